@@ -66,7 +66,7 @@ Public Class Time_Picker
         End Set
     End Property
 
-    Public Property Data(Optional ByVal With_Suffix As Boolean = False) As String
+    Default Public Property Data(ByVal With_Suffix As Boolean) As String
         Get
             ' Output follows CustomFormat, e.g. 14:05 gives "02:05 PM" in 12-hour mode; unchecked
             ' returns an empty string even with a suffix.

@@ -48,6 +48,39 @@ Public NotInheritable Class Logging
         Error_Preparatory
         Error_Operational
         Error_Other
+        ' Names the connectors use: equivalents take the existing value, the rest are their own.
+        Information = Information_Informative
+        Informational_Message = Information_Informative
+        [Error] = Error_General
+        ERR = Error_General
+        Operational_Error = Error_Operational
+        Process_Warning = Information_Warning
+        Unknown = Unspecified
+        Undefined = Unspecified
+        None = Unspecified
+        Execute = 100
+        Execution
+        Summary
+        Priority
+        Critical
+        Debug
+        Debug_Data
+        Exception
+        Important
+        Operational_Information
+        Error_Critical
+        Error_Support
+        Event_Record
+        Web_Service_Outbound_Processing
+        Unknown_situation
+        Connector_Logged_Event
+        Error_Querying_Web_Service
+        Error_Login_Operational
+        Process_Error
+        Process_Message
+        Unexpected_Error
+        Error_Configuration
+        Process
     End Enum
 
 #End Region
@@ -146,7 +179,9 @@ Public NotInheritable Class Logging
         Dim rv As New DataTable
 
         Try
-            My.Computer.FileSystem.DeleteFile(Log_File, FileIO.UIOption.OnlyErrorDialogs, FileIO.RecycleOption.DeletePermanently)
+            ' The one-argument form is the same call (no dialog, deleted permanently); Mono's
+            ' three-argument form looks for a folder instead.
+            My.Computer.FileSystem.DeleteFile(Log_File)
             rv = New_Log(Log_File)
         Catch ex As Exception
             rv = Nothing

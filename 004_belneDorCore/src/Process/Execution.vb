@@ -15,6 +15,14 @@ Public Class Execution
         None = 0
         As_XML_String = 1
         As_Data_Table = 2
+        ' Names the connectors use for the same two members.
+        XML = As_XML_String
+        XML_String = As_XML_String
+        String_XML = As_XML_String
+        Data_As_XML_String = As_XML_String
+        DataTable = As_Data_Table
+        Data_Table = As_Data_Table
+        Data_As_Data_Table = As_Data_Table
     End Enum
 
     ''' <summary>

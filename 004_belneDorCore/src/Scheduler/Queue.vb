@@ -9,7 +9,7 @@ Public Class Queue
 
     Public Const Data_Set_Table_Name_Trigger As String = "Trigger"
 
-    Public Const Day_Splitter As String = "~"
+    Public Const Day_Splitter As String = "|"
 
     Public Const Time_Splitter As String = "~"
 
@@ -715,7 +715,7 @@ Public Class Queue
                         End If
                     Next
                 Case Is = Trigger_Types.Weekly
-                    For Each Next_Days_Time As String In Next_Run_Data.Split(Time_Splitter)
+                    For Each Next_Days_Time As String In Next_Run_Data.Split(Day_Splitter)
                         Dim Day_Time() As String
 
                         Day_Time = Next_Days_Time.Split(Time_Splitter)
@@ -742,7 +742,7 @@ Public Class Queue
 
                     Days_Time = Next_Run_Data.Split(Time_Splitter)
                     If Days_Time.Length > 0 Then
-                        For Each Next_Month_Date As String In Days_Time(0).Split(Time_Splitter)
+                        For Each Next_Month_Date As String In Days_Time(0).Split(Day_Splitter)
                             If CInt(Next_Month_Date) = Current_Date.Day Then
                                 Dim Next_Time As String = Days_Time(1)
                                 Dim proposed_Date As DateTime = CDate(Current_Date.ToString(My.Resources.Date_Format_yyyy_MM_dd) & " " & Next_Time)

@@ -150,7 +150,7 @@ Public Class Settings
     Private Shared Sub Create(ByVal Configuration_Path_And_File_Name As String)
         Dim dt As DataTable = Create_Structure()
         Create_Default_Row(dt)
-        Dim x As New Data.DataSet("Configuration")
+        Dim x As New System.Data.DataSet("Configuration")
         x.Tables.Add(dt)
         x.AcceptChanges()
         x.WriteXml(Configuration_Path_And_File_Name)
