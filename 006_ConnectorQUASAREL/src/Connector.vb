@@ -277,7 +277,7 @@ Public Class Connector
                     ' Only the part after the first dot is checked, and case-sensitively.
                     ' "batch.dat" and "batch.csv" are processed; "batch.DAT" and "batch.v2.dat"
                     ' are not. A name with no dot is also skipped.
-                    If Split(Split(file_Name, "\").Last, ".").Count > 1 AndAlso (Split(Split(file_Name, "\").Last, ".")(1) = "dat" Or Split(Split(file_Name, "\").Last, ".")(1) = "csv") Then
+                    If Split(Path.GetFileName(file_Name), ".").Count > 1 AndAlso (Split(Path.GetFileName(file_Name), ".")(1) = "dat" Or Split(Path.GetFileName(file_Name), ".")(1) = "csv") Then
 
                         ' When Data_From_Service fails, Date_Data is Nothing. Date_Data.Count then
                         ' throws after the file has already been moved, and the outer Catch ends
@@ -295,7 +295,7 @@ Public Class Connector
                         ' already holds a file of that name, which also ends the run through the
                         ' outer Catch. Converted is a subfolder and GetFiles does not recurse, so
                         ' moved files are not picked up again.
-                        File.Move(file_Name, m_Configuration.Source_Folder & "\Converted\" & Split(file_Name, "\").Last.ToString)
+                        File.Move(file_Name, m_Configuration.Source_Folder & "\Converted\" & Path.GetFileName(file_Name))
                         For i = 0 To Date_Data.Count - 1
                             Select Case i
 
@@ -304,20 +304,20 @@ Public Class Connector
                                     ' "Head_batch.dat.xml", "TX_Lines_batch.dat.xml" and
                                     ' "TX_Tax_batch.dat.xml". Index 0 holds the transaction
                                     ' records, 1 the TL line records and 2 the tax records.
-                                    Utility.XML.Write_XML_To_Disk(m_Configuration.Dest_Folder & "\", "Head_" & Split(file_Name, "\").Last.ToString & ".xml", Date_Data(i).ToString)
+                                    Utility.XML.Write_XML_To_Disk(m_Configuration.Dest_Folder & "\", "Head_" & Path.GetFileName(file_Name) & ".xml", Date_Data(i).ToString)
 
                                 Case 1
-                                    Utility.XML.Write_XML_To_Disk(m_Configuration.Dest_Folder & "\", "TX_Lines_" & Split(file_Name, "\").Last.ToString & ".xml", Date_Data(i).ToString)
+                                    Utility.XML.Write_XML_To_Disk(m_Configuration.Dest_Folder & "\", "TX_Lines_" & Path.GetFileName(file_Name) & ".xml", Date_Data(i).ToString)
 
                                 Case 2
-                                    Utility.XML.Write_XML_To_Disk(m_Configuration.Dest_Folder & "\", "TX_Tax_" & Split(file_Name, "\").Last.ToString & ".xml", Date_Data(i).ToString)
+                                    Utility.XML.Write_XML_To_Disk(m_Configuration.Dest_Folder & "\", "TX_Tax_" & Path.GetFileName(file_Name) & ".xml", Date_Data(i).ToString)
                             End Select
 
                         Next
 
                         Log_Message_Robust("Execute", "Moved File", Data.Logging.Log_Entry_Type.Information, "File:: " & file_Name.ToString)
                     Else
-                        Log_Message_Robust("Execute", "File not a .dat or .csv format file", Data.Logging.Log_Entry_Type.Information, Split(file_Name, "\").Last.ToString)
+                        Log_Message_Robust("Execute", "File not a .dat or .csv format file", Data.Logging.Log_Entry_Type.Information, Path.GetFileName(file_Name))
                     End If
                 Next
 

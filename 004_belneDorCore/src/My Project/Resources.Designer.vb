@@ -24,7 +24,7 @@ Namespace My.Resources
      Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
      Global.System.Runtime.CompilerServices.CompilerGeneratedAttribute(),  _
      Global.Microsoft.VisualBasic.HideModuleNameAttribute()>  _
-    Friend Module Resources
+    Public Module Resources
 
         Private resourceMan As Global.System.Resources.ResourceManager
 
@@ -34,7 +34,7 @@ Namespace My.Resources
         '''  Returns the cached ResourceManager instance used by this class.
         '''</summary>
         <Global.System.ComponentModel.EditorBrowsableAttribute(Global.System.ComponentModel.EditorBrowsableState.Advanced)>  _
-        Friend ReadOnly Property ResourceManager() As Global.System.Resources.ResourceManager
+        Public ReadOnly Property ResourceManager() As Global.System.Resources.ResourceManager
             Get
                 If Object.ReferenceEquals(resourceMan, Nothing) Then
                     Dim temp As Global.System.Resources.ResourceManager = New Global.System.Resources.ResourceManager("belneDor_Core.Resources", GetType(Resources).Assembly)
@@ -49,7 +49,7 @@ Namespace My.Resources
         '''  resource lookups using this strongly typed resource class.
         '''</summary>
         <Global.System.ComponentModel.EditorBrowsableAttribute(Global.System.ComponentModel.EditorBrowsableState.Advanced)>  _
-        Friend Property Culture() As Global.System.Globalization.CultureInfo
+        Public Property Culture() As Global.System.Globalization.CultureInfo
             Get
                 Return resourceCulture
             End Get
@@ -61,7 +61,7 @@ Namespace My.Resources
         '''<summary>
         '''  Looks up a localized resource of type System.Drawing.Bitmap.
         '''</summary>
-        Friend ReadOnly Property clear_logs() As System.Drawing.Bitmap
+        Public ReadOnly Property clear_logs() As System.Drawing.Bitmap
             Get
                 Dim obj As Object = ResourceManager.GetObject("clear_logs", resourceCulture)
                 Return CType(obj,System.Drawing.Bitmap)
@@ -71,7 +71,7 @@ Namespace My.Resources
         '''<summary>
         '''  Looks up a localized resource of type System.Drawing.Bitmap.
         '''</summary>
-        Friend ReadOnly Property clock() As System.Drawing.Bitmap
+        Public ReadOnly Property clock() As System.Drawing.Bitmap
             Get
                 Dim obj As Object = ResourceManager.GetObject("clock", resourceCulture)
                 Return CType(obj,System.Drawing.Bitmap)
@@ -81,7 +81,7 @@ Namespace My.Resources
         '''<summary>
         '''  Looks up a localized resource of type System.Drawing.Bitmap.
         '''</summary>
-        Friend ReadOnly Property clock_disabled() As System.Drawing.Bitmap
+        Public ReadOnly Property clock_disabled() As System.Drawing.Bitmap
             Get
                 Dim obj As Object = ResourceManager.GetObject("clock_disabled", resourceCulture)
                 Return CType(obj,System.Drawing.Bitmap)
@@ -91,7 +91,7 @@ Namespace My.Resources
         '''<summary>
         '''  Looks up a localized resource of type System.Drawing.Bitmap.
         '''</summary>
-        Friend ReadOnly Property close() As System.Drawing.Bitmap
+        Public ReadOnly Property close() As System.Drawing.Bitmap
             Get
                 Dim obj As Object = ResourceManager.GetObject("close", resourceCulture)
                 Return CType(obj,System.Drawing.Bitmap)
@@ -101,7 +101,7 @@ Namespace My.Resources
         '''<summary>
         '''  Looks up a localized resource of type System.Drawing.Bitmap.
         '''</summary>
-        Friend ReadOnly Property configure() As System.Drawing.Bitmap
+        Public ReadOnly Property configure() As System.Drawing.Bitmap
             Get
                 Dim obj As Object = ResourceManager.GetObject("configure", resourceCulture)
                 Return CType(obj,System.Drawing.Bitmap)
@@ -111,7 +111,7 @@ Namespace My.Resources
         '''<summary>
         '''  Looks up a localized resource of type System.Drawing.Bitmap.
         '''</summary>
-        Friend ReadOnly Property configure_incomplete() As System.Drawing.Bitmap
+        Public ReadOnly Property configure_incomplete() As System.Drawing.Bitmap
             Get
                 Dim obj As Object = ResourceManager.GetObject("configure_incomplete", resourceCulture)
                 Return CType(obj,System.Drawing.Bitmap)
@@ -121,7 +121,7 @@ Namespace My.Resources
         '''<summary>
         '''  Looks up a localized resource of type System.Drawing.Bitmap.
         '''</summary>
-        Friend ReadOnly Property copy() As System.Drawing.Bitmap
+        Public ReadOnly Property copy() As System.Drawing.Bitmap
             Get
                 Dim obj As Object = ResourceManager.GetObject("copy", resourceCulture)
                 Return CType(obj,System.Drawing.Bitmap)
@@ -131,7 +131,7 @@ Namespace My.Resources
         '''<summary>
         '''  Looks up a localized string similar to yyyy-MM-dd.
         '''</summary>
-        Friend ReadOnly Property Date_Format_yyyy_MM_dd() As String
+        Public ReadOnly Property Date_Format_yyyy_MM_dd() As String
             Get
                 Return ResourceManager.GetString("Date_Format_yyyy_MM_dd", resourceCulture)
             End Get
@@ -140,7 +140,7 @@ Namespace My.Resources
         '''<summary>
         '''  Looks up a localized string similar to yyyy-MM-dd HH:mm:ss.
         '''</summary>
-        Friend ReadOnly Property DateTime_Format_yyyy_MM_dd_HH_mm_ss() As String
+        Public ReadOnly Property DateTime_Format_yyyy_MM_dd_HH_mm_ss() As String
             Get
                 Return ResourceManager.GetString("DateTime_Format_yyyy_MM_dd_HH_mm_ss", resourceCulture)
             End Get
@@ -149,7 +149,7 @@ Namespace My.Resources
         '''<summary>
         '''  Looks up a localized string similar to yyyy-MM-dd HH:mm:ss.fff.
         '''</summary>
-        Friend ReadOnly Property DateTime_Format_yyyy_MM_dd_HH_mm_ss_fff() As String
+        Public ReadOnly Property DateTime_Format_yyyy_MM_dd_HH_mm_ss_fff() As String
             Get
                 Return ResourceManager.GetString("DateTime_Format_yyyy_MM_dd_HH_mm_ss_fff", resourceCulture)
             End Get
@@ -158,7 +158,7 @@ Namespace My.Resources
         '''<summary>
         '''  Looks up a localized string similar to yyyy-MM-dd hh:mm:ss.fff tt.
         '''</summary>
-        Friend ReadOnly Property DateTime_Format_yyyy_MM_dd_hh_mm_ss_fff_tt() As String
+        Public ReadOnly Property DateTime_Format_yyyy_MM_dd_hh_mm_ss_fff_tt() As String
             Get
                 Return ResourceManager.GetString("DateTime_Format_yyyy_MM_dd_hh_mm_ss_fff_tt", resourceCulture)
             End Get
@@ -167,7 +167,7 @@ Namespace My.Resources
         '''<summary>
         '''  Looks up a localized string similar to yyyy-MM-ddTHH:mm:ss.fff.
         '''</summary>
-        Friend ReadOnly Property DateTime_Format_yyyy_MM_ddTHH_mm_ss_fff() As String
+        Public ReadOnly Property DateTime_Format_yyyy_MM_ddTHH_mm_ss_fff() As String
             Get
                 Return ResourceManager.GetString("DateTime_Format_yyyy_MM_ddTHH_mm_ss_fff", resourceCulture)
             End Get
@@ -176,7 +176,7 @@ Namespace My.Resources
         '''<summary>
         '''  Looks up a localized string similar to |.
         '''</summary>
-        Friend ReadOnly Property Day_Splitter() As String
+        Public ReadOnly Property Day_Splitter() As String
             Get
                 Return ResourceManager.GetString("Day_Splitter", resourceCulture)
             End Get
@@ -185,7 +185,7 @@ Namespace My.Resources
         '''<summary>
         '''  Looks up a localized resource of type System.Drawing.Bitmap.
         '''</summary>
-        Friend ReadOnly Property delete() As System.Drawing.Bitmap
+        Public ReadOnly Property delete() As System.Drawing.Bitmap
             Get
                 Dim obj As Object = ResourceManager.GetObject("delete", resourceCulture)
                 Return CType(obj,System.Drawing.Bitmap)
@@ -195,7 +195,7 @@ Namespace My.Resources
         '''<summary>
         '''  Looks up a localized resource of type System.Drawing.Bitmap.
         '''</summary>
-        Friend ReadOnly Property edit() As System.Drawing.Bitmap
+        Public ReadOnly Property edit() As System.Drawing.Bitmap
             Get
                 Dim obj As Object = ResourceManager.GetObject("edit", resourceCulture)
                 Return CType(obj,System.Drawing.Bitmap)
@@ -205,7 +205,7 @@ Namespace My.Resources
         '''<summary>
         '''  Looks up a localized string similar to The connector {Connector_Key} is not supported..
         '''</summary>
-        Friend ReadOnly Property Error_Connector_Unsupported() As String
+        Public ReadOnly Property Error_Connector_Unsupported() As String
             Get
                 Return ResourceManager.GetString("Error_Connector_Unsupported", resourceCulture)
             End Get
@@ -214,7 +214,7 @@ Namespace My.Resources
         '''<summary>
         '''  Looks up a localized string similar to belneDor_Queue.
         '''</summary>
-        Friend ReadOnly Property File_Name_Queue() As String
+        Public ReadOnly Property File_Name_Queue() As String
             Get
                 Return ResourceManager.GetString("File_Name_Queue", resourceCulture)
             End Get
@@ -223,7 +223,7 @@ Namespace My.Resources
         '''<summary>
         '''  Looks up a localized string similar to belneDor_Scheduler.
         '''</summary>
-        Friend ReadOnly Property File_Name_Scheduler() As String
+        Public ReadOnly Property File_Name_Scheduler() As String
             Get
                 Return ResourceManager.GetString("File_Name_Scheduler", resourceCulture)
             End Get
@@ -232,7 +232,7 @@ Namespace My.Resources
         '''<summary>
         '''  Looks up a localized string similar to About belneDor.
         '''</summary>
-        Friend ReadOnly Property Form_Name_About() As String
+        Public ReadOnly Property Form_Name_About() As String
             Get
                 Return ResourceManager.GetString("Form_Name_About", resourceCulture)
             End Get
@@ -241,7 +241,7 @@ Namespace My.Resources
         '''<summary>
         '''  Looks up a localized string similar to belneDor Console.
         '''</summary>
-        Friend ReadOnly Property Form_Name_Console() As String
+        Public ReadOnly Property Form_Name_Console() As String
             Get
                 Return ResourceManager.GetString("Form_Name_Console", resourceCulture)
             End Get
@@ -250,7 +250,7 @@ Namespace My.Resources
         '''<summary>
         '''  Looks up a localized string similar to License.
         '''</summary>
-        Friend ReadOnly Property Form_Name_License() As String
+        Public ReadOnly Property Form_Name_License() As String
             Get
                 Return ResourceManager.GetString("Form_Name_License", resourceCulture)
             End Get
@@ -259,7 +259,7 @@ Namespace My.Resources
         '''<summary>
         '''  Looks up a localized string similar to Schedule.
         '''</summary>
-        Friend ReadOnly Property Form_Name_Schedule() As String
+        Public ReadOnly Property Form_Name_Schedule() As String
             Get
                 Return ResourceManager.GetString("Form_Name_Schedule", resourceCulture)
             End Get
@@ -268,7 +268,7 @@ Namespace My.Resources
         '''<summary>
         '''  Looks up a localized string similar to Status.
         '''</summary>
-        Friend ReadOnly Property Form_Name_Status() As String
+        Public ReadOnly Property Form_Name_Status() As String
             Get
                 Return ResourceManager.GetString("Form_Name_Status", resourceCulture)
             End Get
@@ -277,7 +277,7 @@ Namespace My.Resources
         '''<summary>
         '''  Looks up a localized resource of type System.Drawing.Icon.
         '''</summary>
-        Friend ReadOnly Property Gateway() As System.Drawing.Icon
+        Public ReadOnly Property Gateway() As System.Drawing.Icon
             Get
                 Dim obj As Object = ResourceManager.GetObject("Gateway", resourceCulture)
                 Return CType(obj,System.Drawing.Icon)
@@ -287,7 +287,7 @@ Namespace My.Resources
         '''<summary>
         '''  Looks up a localized resource of type System.Drawing.Bitmap.
         '''</summary>
-        Friend ReadOnly Property info_info() As System.Drawing.Bitmap
+        Public ReadOnly Property info_info() As System.Drawing.Bitmap
             Get
                 Dim obj As Object = ResourceManager.GetObject("info_info", resourceCulture)
                 Return CType(obj,System.Drawing.Bitmap)
@@ -297,7 +297,7 @@ Namespace My.Resources
         '''<summary>
         '''  Looks up a localized resource of type System.Drawing.Bitmap.
         '''</summary>
-        Friend ReadOnly Property info_info_disabled() As System.Drawing.Bitmap
+        Public ReadOnly Property info_info_disabled() As System.Drawing.Bitmap
             Get
                 Dim obj As Object = ResourceManager.GetObject("info_info_disabled", resourceCulture)
                 Return CType(obj,System.Drawing.Bitmap)
@@ -307,7 +307,7 @@ Namespace My.Resources
         '''<summary>
         '''  Looks up a localized resource of type System.Drawing.Bitmap.
         '''</summary>
-        Friend ReadOnly Property license() As System.Drawing.Bitmap
+        Public ReadOnly Property license() As System.Drawing.Bitmap
             Get
                 Dim obj As Object = ResourceManager.GetObject("license", resourceCulture)
                 Return CType(obj,System.Drawing.Bitmap)
@@ -317,7 +317,7 @@ Namespace My.Resources
         '''<summary>
         '''  Looks up a localized string similar to Clear the log of this connector?.
         '''</summary>
-        Friend ReadOnly Property Message_Confirm_Clear_Log() As String
+        Public ReadOnly Property Message_Confirm_Clear_Log() As String
             Get
                 Return ResourceManager.GetString("Message_Confirm_Clear_Log", resourceCulture)
             End Get
@@ -326,7 +326,7 @@ Namespace My.Resources
         '''<summary>
         '''  Looks up a localized string similar to Delete this schedule item?.
         '''</summary>
-        Friend ReadOnly Property Message_Confirm_Delete() As String
+        Public ReadOnly Property Message_Confirm_Delete() As String
             Get
                 Return ResourceManager.GetString("Message_Confirm_Delete", resourceCulture)
             End Get
@@ -335,7 +335,7 @@ Namespace My.Resources
         '''<summary>
         '''  Looks up a localized string similar to Tick to let the scheduler run this connector..
         '''</summary>
-        Friend ReadOnly Property Message_Connector_Activate() As String
+        Public ReadOnly Property Message_Connector_Activate() As String
             Get
                 Return ResourceManager.GetString("Message_Connector_Activate", resourceCulture)
             End Get
@@ -344,7 +344,7 @@ Namespace My.Resources
         '''<summary>
         '''  Looks up a localized string similar to Configure and schedule the connector before activating it..
         '''</summary>
-        Friend ReadOnly Property Message_Connector_Cannot_Activate() As String
+        Public ReadOnly Property Message_Connector_Cannot_Activate() As String
             Get
                 Return ResourceManager.GetString("Message_Connector_Cannot_Activate", resourceCulture)
             End Get
@@ -353,7 +353,7 @@ Namespace My.Resources
         '''<summary>
         '''  Looks up a localized string similar to Configure the connector before scheduling it..
         '''</summary>
-        Friend ReadOnly Property Message_Connector_Cannot_Schedule() As String
+        Public ReadOnly Property Message_Connector_Cannot_Schedule() As String
             Get
                 Return ResourceManager.GetString("Message_Connector_Cannot_Schedule", resourceCulture)
             End Get
@@ -362,7 +362,7 @@ Namespace My.Resources
         '''<summary>
         '''  Looks up a localized string similar to Configured. Click to change the configuration..
         '''</summary>
-        Friend ReadOnly Property Message_Connector_Configured() As String
+        Public ReadOnly Property Message_Connector_Configured() As String
             Get
                 Return ResourceManager.GetString("Message_Connector_Configured", resourceCulture)
             End Get
@@ -371,7 +371,7 @@ Namespace My.Resources
         '''<summary>
         '''  Looks up a localized string similar to No status until the connector is scheduled..
         '''</summary>
-        Friend ReadOnly Property Message_Connector_No_Status() As String
+        Public ReadOnly Property Message_Connector_No_Status() As String
             Get
                 Return ResourceManager.GetString("Message_Connector_No_Status", resourceCulture)
             End Get
@@ -380,7 +380,7 @@ Namespace My.Resources
         '''<summary>
         '''  Looks up a localized string similar to Not configured. Click to configure..
         '''</summary>
-        Friend ReadOnly Property Message_Connector_Not_Configured() As String
+        Public ReadOnly Property Message_Connector_Not_Configured() As String
             Get
                 Return ResourceManager.GetString("Message_Connector_Not_Configured", resourceCulture)
             End Get
@@ -389,7 +389,7 @@ Namespace My.Resources
         '''<summary>
         '''  Looks up a localized string similar to Click to schedule..
         '''</summary>
-        Friend ReadOnly Property Message_Connector_Schedule() As String
+        Public ReadOnly Property Message_Connector_Schedule() As String
             Get
                 Return ResourceManager.GetString("Message_Connector_Schedule", resourceCulture)
             End Get
@@ -398,7 +398,7 @@ Namespace My.Resources
         '''<summary>
         '''  Looks up a localized string similar to Click to view the log..
         '''</summary>
-        Friend ReadOnly Property Message_Connector_Status() As String
+        Public ReadOnly Property Message_Connector_Status() As String
             Get
                 Return ResourceManager.GetString("Message_Connector_Status", resourceCulture)
             End Get
@@ -407,7 +407,7 @@ Namespace My.Resources
         '''<summary>
         '''  Looks up a localized string similar to The trial has expired or the license key is not valid..
         '''</summary>
-        Friend ReadOnly Property Message_License_Expired() As String
+        Public ReadOnly Property Message_License_Expired() As String
             Get
                 Return ResourceManager.GetString("Message_License_Expired", resourceCulture)
             End Get
@@ -416,7 +416,7 @@ Namespace My.Resources
         '''<summary>
         '''  Looks up a localized string similar to The license key is not valid..
         '''</summary>
-        Friend ReadOnly Property Message_License_Invalid() As String
+        Public ReadOnly Property Message_License_Invalid() As String
             Get
                 Return ResourceManager.GetString("Message_License_Invalid", resourceCulture)
             End Get
@@ -425,7 +425,7 @@ Namespace My.Resources
         '''<summary>
         '''  Looks up a localized string similar to This schedule item already exists..
         '''</summary>
-        Friend ReadOnly Property Message_Schedule_Item_Already_Exists() As String
+        Public ReadOnly Property Message_Schedule_Item_Already_Exists() As String
             Get
                 Return ResourceManager.GetString("Message_Schedule_Item_Already_Exists", resourceCulture)
             End Get
@@ -434,7 +434,7 @@ Namespace My.Resources
         '''<summary>
         '''  Looks up a localized string similar to Scheduler Service Not Running.
         '''</summary>
-        Friend ReadOnly Property Message_Scheduler_Service_Not_Running() As String
+        Public ReadOnly Property Message_Scheduler_Service_Not_Running() As String
             Get
                 Return ResourceManager.GetString("Message_Scheduler_Service_Not_Running", resourceCulture)
             End Get
@@ -443,7 +443,7 @@ Namespace My.Resources
         '''<summary>
         '''  Looks up a localized string similar to Scheduler Service Running.
         '''</summary>
-        Friend ReadOnly Property Message_Scheduler_Service_Running() As String
+        Public ReadOnly Property Message_Scheduler_Service_Running() As String
             Get
                 Return ResourceManager.GetString("Message_Scheduler_Service_Running", resourceCulture)
             End Get
@@ -452,7 +452,7 @@ Namespace My.Resources
         '''<summary>
         '''  Looks up a localized resource of type System.Drawing.Bitmap.
         '''</summary>
-        Friend ReadOnly Property refresh() As System.Drawing.Bitmap
+        Public ReadOnly Property refresh() As System.Drawing.Bitmap
             Get
                 Dim obj As Object = ResourceManager.GetObject("refresh", resourceCulture)
                 Return CType(obj,System.Drawing.Bitmap)
@@ -462,7 +462,7 @@ Namespace My.Resources
         '''<summary>
         '''  Looks up a localized resource of type System.Drawing.Bitmap.
         '''</summary>
-        Friend ReadOnly Property save() As System.Drawing.Bitmap
+        Public ReadOnly Property save() As System.Drawing.Bitmap
             Get
                 Dim obj As Object = ResourceManager.GetObject("save", resourceCulture)
                 Return CType(obj,System.Drawing.Bitmap)
@@ -472,7 +472,7 @@ Namespace My.Resources
         '''<summary>
         '''  Looks up a localized resource of type System.Drawing.Icon.
         '''</summary>
-        Friend ReadOnly Property Schedule() As System.Drawing.Icon
+        Public ReadOnly Property Schedule() As System.Drawing.Icon
             Get
                 Dim obj As Object = ResourceManager.GetObject("Schedule", resourceCulture)
                 Return CType(obj,System.Drawing.Icon)
@@ -482,7 +482,7 @@ Namespace My.Resources
         '''<summary>
         '''  Looks up a localized string similar to belneDorSchedulerService.
         '''</summary>
-        Friend ReadOnly Property Scheduler_Service_Name() As String
+        Public ReadOnly Property Scheduler_Service_Name() As String
             Get
                 Return ResourceManager.GetString("Scheduler_Service_Name", resourceCulture)
             End Get
@@ -491,7 +491,7 @@ Namespace My.Resources
         '''<summary>
         '''  Looks up a localized resource of type System.Drawing.Bitmap.
         '''</summary>
-        Friend ReadOnly Property start_service() As System.Drawing.Bitmap
+        Public ReadOnly Property start_service() As System.Drawing.Bitmap
             Get
                 Dim obj As Object = ResourceManager.GetObject("start_service", resourceCulture)
                 Return CType(obj,System.Drawing.Bitmap)
@@ -501,7 +501,7 @@ Namespace My.Resources
         '''<summary>
         '''  Looks up a localized resource of type System.Drawing.Icon.
         '''</summary>
-        Friend ReadOnly Property Status() As System.Drawing.Icon
+        Public ReadOnly Property Status() As System.Drawing.Icon
             Get
                 Dim obj As Object = ResourceManager.GetObject("Status", resourceCulture)
                 Return CType(obj,System.Drawing.Icon)
@@ -511,7 +511,7 @@ Namespace My.Resources
         '''<summary>
         '''  Looks up a localized resource of type System.Drawing.Bitmap.
         '''</summary>
-        Friend ReadOnly Property stop_service() As System.Drawing.Bitmap
+        Public ReadOnly Property stop_service() As System.Drawing.Bitmap
             Get
                 Dim obj As Object = ResourceManager.GetObject("stop_service", resourceCulture)
                 Return CType(obj,System.Drawing.Bitmap)
@@ -521,7 +521,7 @@ Namespace My.Resources
         '''<summary>
         '''  Looks up a localized string similar to ~.
         '''</summary>
-        Friend ReadOnly Property Time_Splitter() As String
+        Public ReadOnly Property Time_Splitter() As String
             Get
                 Return ResourceManager.GetString("Time_Splitter", resourceCulture)
             End Get
@@ -530,7 +530,7 @@ Namespace My.Resources
         '''<summary>
         '''  Looks up a localized string similar to Clear Log.
         '''</summary>
-        Friend ReadOnly Property Title_Confirm_Clear_Log() As String
+        Public ReadOnly Property Title_Confirm_Clear_Log() As String
             Get
                 Return ResourceManager.GetString("Title_Confirm_Clear_Log", resourceCulture)
             End Get
@@ -539,7 +539,7 @@ Namespace My.Resources
         '''<summary>
         '''  Looks up a localized string similar to Delete.
         '''</summary>
-        Friend ReadOnly Property Title_Confirm_Delete() As String
+        Public ReadOnly Property Title_Confirm_Delete() As String
             Get
                 Return ResourceManager.GetString("Title_Confirm_Delete", resourceCulture)
             End Get
@@ -548,7 +548,7 @@ Namespace My.Resources
         '''<summary>
         '''  Looks up a localized string similar to License.
         '''</summary>
-        Friend ReadOnly Property Title_License_Invalid() As String
+        Public ReadOnly Property Title_License_Invalid() As String
             Get
                 Return ResourceManager.GetString("Title_License_Invalid", resourceCulture)
             End Get
@@ -557,7 +557,7 @@ Namespace My.Resources
         '''<summary>
         '''  Looks up a localized string similar to Duplicate.
         '''</summary>
-        Friend ReadOnly Property Title_Schedule_Item_Already_Exists() As String
+        Public ReadOnly Property Title_Schedule_Item_Already_Exists() As String
             Get
                 Return ResourceManager.GetString("Title_Schedule_Item_Already_Exists", resourceCulture)
             End Get
@@ -566,7 +566,7 @@ Namespace My.Resources
         '''<summary>
         '''  Looks up a localized string similar to Daily.
         '''</summary>
-        Friend ReadOnly Property Trigger_Type_Daily() As String
+        Public ReadOnly Property Trigger_Type_Daily() As String
             Get
                 Return ResourceManager.GetString("Trigger_Type_Daily", resourceCulture)
             End Get
@@ -575,7 +575,7 @@ Namespace My.Resources
         '''<summary>
         '''  Looks up a localized string similar to Daily at {Matrix}.
         '''</summary>
-        Friend ReadOnly Property Trigger_Type_Daily_Description() As String
+        Public ReadOnly Property Trigger_Type_Daily_Description() As String
             Get
                 Return ResourceManager.GetString("Trigger_Type_Daily_Description", resourceCulture)
             End Get
@@ -584,7 +584,7 @@ Namespace My.Resources
         '''<summary>
         '''  Looks up a localized string similar to Monthly.
         '''</summary>
-        Friend ReadOnly Property Trigger_Type_Monthly() As String
+        Public ReadOnly Property Trigger_Type_Monthly() As String
             Get
                 Return ResourceManager.GetString("Trigger_Type_Monthly", resourceCulture)
             End Get
@@ -593,7 +593,7 @@ Namespace My.Resources
         '''<summary>
         '''  Looks up a localized string similar to Monthly on day {Matrix}.
         '''</summary>
-        Friend ReadOnly Property Trigger_Type_Monthly_Description() As String
+        Public ReadOnly Property Trigger_Type_Monthly_Description() As String
             Get
                 Return ResourceManager.GetString("Trigger_Type_Monthly_Description", resourceCulture)
             End Get
@@ -602,7 +602,7 @@ Namespace My.Resources
         '''<summary>
         '''  Looks up a localized string similar to None.
         '''</summary>
-        Friend ReadOnly Property Trigger_Type_None() As String
+        Public ReadOnly Property Trigger_Type_None() As String
             Get
                 Return ResourceManager.GetString("Trigger_Type_None", resourceCulture)
             End Get
@@ -611,7 +611,7 @@ Namespace My.Resources
         '''<summary>
         '''  Looks up a localized string similar to Periodic (Days).
         '''</summary>
-        Friend ReadOnly Property Trigger_Type_Periodic_Days() As String
+        Public ReadOnly Property Trigger_Type_Periodic_Days() As String
             Get
                 Return ResourceManager.GetString("Trigger_Type_Periodic_Days", resourceCulture)
             End Get
@@ -620,7 +620,7 @@ Namespace My.Resources
         '''<summary>
         '''  Looks up a localized string similar to Every {Span} {Period}.
         '''</summary>
-        Friend ReadOnly Property Trigger_Type_Periodic_Description() As String
+        Public ReadOnly Property Trigger_Type_Periodic_Description() As String
             Get
                 Return ResourceManager.GetString("Trigger_Type_Periodic_Description", resourceCulture)
             End Get
@@ -629,7 +629,7 @@ Namespace My.Resources
         '''<summary>
         '''  Looks up a localized string similar to Periodic (Hours).
         '''</summary>
-        Friend ReadOnly Property Trigger_Type_Periodic_Hours() As String
+        Public ReadOnly Property Trigger_Type_Periodic_Hours() As String
             Get
                 Return ResourceManager.GetString("Trigger_Type_Periodic_Hours", resourceCulture)
             End Get
@@ -638,7 +638,7 @@ Namespace My.Resources
         '''<summary>
         '''  Looks up a localized string similar to Periodic (Minutes).
         '''</summary>
-        Friend ReadOnly Property Trigger_Type_Periodic_Minutes() As String
+        Public ReadOnly Property Trigger_Type_Periodic_Minutes() As String
             Get
                 Return ResourceManager.GetString("Trigger_Type_Periodic_Minutes", resourceCulture)
             End Get
@@ -647,7 +647,7 @@ Namespace My.Resources
         '''<summary>
         '''  Looks up a localized string similar to Weekly.
         '''</summary>
-        Friend ReadOnly Property Trigger_Type_Weekly() As String
+        Public ReadOnly Property Trigger_Type_Weekly() As String
             Get
                 Return ResourceManager.GetString("Trigger_Type_Weekly", resourceCulture)
             End Get
@@ -656,7 +656,7 @@ Namespace My.Resources
         '''<summary>
         '''  Looks up a localized string similar to Weekly on {Matrix}.
         '''</summary>
-        Friend ReadOnly Property Trigger_Type_Weekly_Description() As String
+        Public ReadOnly Property Trigger_Type_Weekly_Description() As String
             Get
                 Return ResourceManager.GetString("Trigger_Type_Weekly_Description", resourceCulture)
             End Get
@@ -665,7 +665,7 @@ Namespace My.Resources
         '''<summary>
         '''  Looks up a localized string similar to Clear Log.
         '''</summary>
-        Friend ReadOnly Property UI_Button_Clear_Log() As String
+        Public ReadOnly Property UI_Button_Clear_Log() As String
             Get
                 Return ResourceManager.GetString("UI_Button_Clear_Log", resourceCulture)
             End Get
@@ -674,7 +674,7 @@ Namespace My.Resources
         '''<summary>
         '''  Looks up a localized string similar to Close.
         '''</summary>
-        Friend ReadOnly Property UI_Button_Close() As String
+        Public ReadOnly Property UI_Button_Close() As String
             Get
                 Return ResourceManager.GetString("UI_Button_Close", resourceCulture)
             End Get
@@ -683,7 +683,7 @@ Namespace My.Resources
         '''<summary>
         '''  Looks up a localized string similar to Copy.
         '''</summary>
-        Friend ReadOnly Property UI_Button_Copy_To_Clipboard() As String
+        Public ReadOnly Property UI_Button_Copy_To_Clipboard() As String
             Get
                 Return ResourceManager.GetString("UI_Button_Copy_To_Clipboard", resourceCulture)
             End Get
@@ -692,7 +692,7 @@ Namespace My.Resources
         '''<summary>
         '''  Looks up a localized string similar to New.
         '''</summary>
-        Friend ReadOnly Property UI_Button_New() As String
+        Public ReadOnly Property UI_Button_New() As String
             Get
                 Return ResourceManager.GetString("UI_Button_New", resourceCulture)
             End Get
@@ -701,7 +701,7 @@ Namespace My.Resources
         '''<summary>
         '''  Looks up a localized string similar to Refresh.
         '''</summary>
-        Friend ReadOnly Property UI_Button_Refresh_Available_Connectors() As String
+        Public ReadOnly Property UI_Button_Refresh_Available_Connectors() As String
             Get
                 Return ResourceManager.GetString("UI_Button_Refresh_Available_Connectors", resourceCulture)
             End Get
@@ -710,7 +710,7 @@ Namespace My.Resources
         '''<summary>
         '''  Looks up a localized string similar to Save.
         '''</summary>
-        Friend ReadOnly Property UI_Button_Save() As String
+        Public ReadOnly Property UI_Button_Save() As String
             Get
                 Return ResourceManager.GetString("UI_Button_Save", resourceCulture)
             End Get
@@ -719,7 +719,7 @@ Namespace My.Resources
         '''<summary>
         '''  Looks up a localized string similar to Save.
         '''</summary>
-        Friend ReadOnly Property UI_Button_Save_Queue() As String
+        Public ReadOnly Property UI_Button_Save_Queue() As String
             Get
                 Return ResourceManager.GetString("UI_Button_Save_Queue", resourceCulture)
             End Get
@@ -728,7 +728,7 @@ Namespace My.Resources
         '''<summary>
         '''  Looks up a localized string similar to Configured.
         '''</summary>
-        Friend ReadOnly Property UI_Data_List_Header_Configured() As String
+        Public ReadOnly Property UI_Data_List_Header_Configured() As String
             Get
                 Return ResourceManager.GetString("UI_Data_List_Header_Configured", resourceCulture)
             End Get
@@ -737,7 +737,7 @@ Namespace My.Resources
         '''<summary>
         '''  Looks up a localized string similar to Access.
         '''</summary>
-        Friend ReadOnly Property UI_Data_List_Header_Connector_Access_Type() As String
+        Public ReadOnly Property UI_Data_List_Header_Connector_Access_Type() As String
             Get
                 Return ResourceManager.GetString("UI_Data_List_Header_Connector_Access_Type", resourceCulture)
             End Get
@@ -746,7 +746,7 @@ Namespace My.Resources
         '''<summary>
         '''  Looks up a localized string similar to Connector.
         '''</summary>
-        Friend ReadOnly Property UI_Data_List_Header_Connector_Name() As String
+        Public ReadOnly Property UI_Data_List_Header_Connector_Name() As String
             Get
                 Return ResourceManager.GetString("UI_Data_List_Header_Connector_Name", resourceCulture)
             End Get
@@ -755,7 +755,7 @@ Namespace My.Resources
         '''<summary>
         '''  Looks up a localized string similar to Delete.
         '''</summary>
-        Friend ReadOnly Property UI_Data_List_Header_Delete() As String
+        Public ReadOnly Property UI_Data_List_Header_Delete() As String
             Get
                 Return ResourceManager.GetString("UI_Data_List_Header_Delete", resourceCulture)
             End Get
@@ -764,7 +764,7 @@ Namespace My.Resources
         '''<summary>
         '''  Looks up a localized string similar to Description.
         '''</summary>
-        Friend ReadOnly Property UI_Data_List_Header_Description() As String
+        Public ReadOnly Property UI_Data_List_Header_Description() As String
             Get
                 Return ResourceManager.GetString("UI_Data_List_Header_Description", resourceCulture)
             End Get
@@ -773,7 +773,7 @@ Namespace My.Resources
         '''<summary>
         '''  Looks up a localized string similar to Edit.
         '''</summary>
-        Friend ReadOnly Property UI_Data_List_Header_Edit() As String
+        Public ReadOnly Property UI_Data_List_Header_Edit() As String
             Get
                 Return ResourceManager.GetString("UI_Data_List_Header_Edit", resourceCulture)
             End Get
@@ -782,7 +782,7 @@ Namespace My.Resources
         '''<summary>
         '''  Looks up a localized string similar to Records Returned.
         '''</summary>
-        Friend ReadOnly Property UI_Data_List_Header_Last_Records_Returned() As String
+        Public ReadOnly Property UI_Data_List_Header_Last_Records_Returned() As String
             Get
                 Return ResourceManager.GetString("UI_Data_List_Header_Last_Records_Returned", resourceCulture)
             End Get
@@ -791,7 +791,7 @@ Namespace My.Resources
         '''<summary>
         '''  Looks up a localized string similar to Last Run Date.
         '''</summary>
-        Friend ReadOnly Property UI_Data_List_Header_Last_Run_Date() As String
+        Public ReadOnly Property UI_Data_List_Header_Last_Run_Date() As String
             Get
                 Return ResourceManager.GetString("UI_Data_List_Header_Last_Run_Date", resourceCulture)
             End Get
@@ -800,7 +800,7 @@ Namespace My.Resources
         '''<summary>
         '''  Looks up a localized string similar to Status Message.
         '''</summary>
-        Friend ReadOnly Property UI_Data_List_Header_Last_Status_Message() As String
+        Public ReadOnly Property UI_Data_List_Header_Last_Status_Message() As String
             Get
                 Return ResourceManager.GetString("UI_Data_List_Header_Last_Status_Message", resourceCulture)
             End Get
@@ -809,7 +809,7 @@ Namespace My.Resources
         '''<summary>
         '''  Looks up a localized string similar to Schedule.
         '''</summary>
-        Friend ReadOnly Property UI_Data_List_Header_Schedule() As String
+        Public ReadOnly Property UI_Data_List_Header_Schedule() As String
             Get
                 Return ResourceManager.GetString("UI_Data_List_Header_Schedule", resourceCulture)
             End Get
@@ -818,7 +818,7 @@ Namespace My.Resources
         '''<summary>
         '''  Looks up a localized string similar to Status.
         '''</summary>
-        Friend ReadOnly Property UI_Data_List_Header_Status() As String
+        Public ReadOnly Property UI_Data_List_Header_Status() As String
             Get
                 Return ResourceManager.GetString("UI_Data_List_Header_Status", resourceCulture)
             End Get
@@ -827,7 +827,7 @@ Namespace My.Resources
         '''<summary>
         '''  Looks up a localized string similar to For connector: .
         '''</summary>
-        Friend ReadOnly Property UI_For_Connector() As String
+        Public ReadOnly Property UI_For_Connector() As String
             Get
                 Return ResourceManager.GetString("UI_For_Connector", resourceCulture)
             End Get
@@ -836,7 +836,7 @@ Namespace My.Resources
         '''<summary>
         '''  Looks up a localized string similar to Client Name.
         '''</summary>
-        Friend ReadOnly Property UI_License_Client_Name() As String
+        Public ReadOnly Property UI_License_Client_Name() As String
             Get
                 Return ResourceManager.GetString("UI_License_Client_Name", resourceCulture)
             End Get
@@ -845,7 +845,7 @@ Namespace My.Resources
         '''<summary>
         '''  Looks up a localized string similar to Contact Email.
         '''</summary>
-        Friend ReadOnly Property UI_License_Contact_Email() As String
+        Public ReadOnly Property UI_License_Contact_Email() As String
             Get
                 Return ResourceManager.GetString("UI_License_Contact_Email", resourceCulture)
             End Get
@@ -854,7 +854,7 @@ Namespace My.Resources
         '''<summary>
         '''  Looks up a localized string similar to Key Code.
         '''</summary>
-        Friend ReadOnly Property UI_License_Key_Code() As String
+        Public ReadOnly Property UI_License_Key_Code() As String
             Get
                 Return ResourceManager.GetString("UI_License_Key_Code", resourceCulture)
             End Get
@@ -863,7 +863,7 @@ Namespace My.Resources
         '''<summary>
         '''  Looks up a localized string similar to Help.
         '''</summary>
-        Friend ReadOnly Property UI_Menu_Help() As String
+        Public ReadOnly Property UI_Menu_Help() As String
             Get
                 Return ResourceManager.GetString("UI_Menu_Help", resourceCulture)
             End Get
@@ -872,7 +872,7 @@ Namespace My.Resources
         '''<summary>
         '''  Looks up a localized string similar to About.
         '''</summary>
-        Friend ReadOnly Property UI_Menu_Help_About() As String
+        Public ReadOnly Property UI_Menu_Help_About() As String
             Get
                 Return ResourceManager.GetString("UI_Menu_Help_About", resourceCulture)
             End Get
@@ -881,7 +881,7 @@ Namespace My.Resources
         '''<summary>
         '''  Looks up a localized string similar to System.
         '''</summary>
-        Friend ReadOnly Property UI_Menu_System() As String
+        Public ReadOnly Property UI_Menu_System() As String
             Get
                 Return ResourceManager.GetString("UI_Menu_System", resourceCulture)
             End Get
@@ -890,7 +890,7 @@ Namespace My.Resources
         '''<summary>
         '''  Looks up a localized string similar to Exit.
         '''</summary>
-        Friend ReadOnly Property UI_Menu_System_Exit() As String
+        Public ReadOnly Property UI_Menu_System_Exit() As String
             Get
                 Return ResourceManager.GetString("UI_Menu_System_Exit", resourceCulture)
             End Get
@@ -899,7 +899,7 @@ Namespace My.Resources
         '''<summary>
         '''  Looks up a localized string similar to License.
         '''</summary>
-        Friend ReadOnly Property UI_Menu_System_License() As String
+        Public ReadOnly Property UI_Menu_System_License() As String
             Get
                 Return ResourceManager.GetString("UI_Menu_System_License", resourceCulture)
             End Get
@@ -908,7 +908,7 @@ Namespace My.Resources
         '''<summary>
         '''  Looks up a localized string similar to Copied to the clipboard at {DateTime}.
         '''</summary>
-        Friend ReadOnly Property UI_Message_Copied_To_Clipboard() As String
+        Public ReadOnly Property UI_Message_Copied_To_Clipboard() As String
             Get
                 Return ResourceManager.GetString("UI_Message_Copied_To_Clipboard", resourceCulture)
             End Get
@@ -917,7 +917,7 @@ Namespace My.Resources
         '''<summary>
         '''  Looks up a localized string similar to A day that the month does not have is skipped..
         '''</summary>
-        Friend ReadOnly Property UI_Note_Trigger_Type_Monthly() As String
+        Public ReadOnly Property UI_Note_Trigger_Type_Monthly() As String
             Get
                 Return ResourceManager.GetString("UI_Note_Trigger_Type_Monthly", resourceCulture)
             End Get
@@ -926,7 +926,7 @@ Namespace My.Resources
         '''<summary>
         '''  Looks up a localized string similar to Times.
         '''</summary>
-        Friend ReadOnly Property UI_Scheduler_Daily_Times() As String
+        Public ReadOnly Property UI_Scheduler_Daily_Times() As String
             Get
                 Return ResourceManager.GetString("UI_Scheduler_Daily_Times", resourceCulture)
             End Get
@@ -935,7 +935,7 @@ Namespace My.Resources
         '''<summary>
         '''  Looks up a localized string similar to Editor.
         '''</summary>
-        Friend ReadOnly Property UI_Scheduler_Item_Editor() As String
+        Public ReadOnly Property UI_Scheduler_Item_Editor() As String
             Get
                 Return ResourceManager.GetString("UI_Scheduler_Item_Editor", resourceCulture)
             End Get
@@ -944,7 +944,7 @@ Namespace My.Resources
         '''<summary>
         '''  Looks up a localized string similar to Schedule.
         '''</summary>
-        Friend ReadOnly Property UI_Scheduler_Item_List() As String
+        Public ReadOnly Property UI_Scheduler_Item_List() As String
             Get
                 Return ResourceManager.GetString("UI_Scheduler_Item_List", resourceCulture)
             End Get
@@ -953,7 +953,7 @@ Namespace My.Resources
         '''<summary>
         '''  Looks up a localized string similar to Days.
         '''</summary>
-        Friend ReadOnly Property UI_Scheduler_Monthly_Days() As String
+        Public ReadOnly Property UI_Scheduler_Monthly_Days() As String
             Get
                 Return ResourceManager.GetString("UI_Scheduler_Monthly_Days", resourceCulture)
             End Get
@@ -962,7 +962,7 @@ Namespace My.Resources
         '''<summary>
         '''  Looks up a localized string similar to Every.
         '''</summary>
-        Friend ReadOnly Property UI_Scheduler_Periodic_Span() As String
+        Public ReadOnly Property UI_Scheduler_Periodic_Span() As String
             Get
                 Return ResourceManager.GetString("UI_Scheduler_Periodic_Span", resourceCulture)
             End Get
@@ -971,7 +971,7 @@ Namespace My.Resources
         '''<summary>
         '''  Looks up a localized string similar to Trigger Type.
         '''</summary>
-        Friend ReadOnly Property UI_Scheduler_Trigger_Type() As String
+        Public ReadOnly Property UI_Scheduler_Trigger_Type() As String
             Get
                 Return ResourceManager.GetString("UI_Scheduler_Trigger_Type", resourceCulture)
             End Get
@@ -980,7 +980,7 @@ Namespace My.Resources
         '''<summary>
         '''  Looks up a localized string similar to Days.
         '''</summary>
-        Friend ReadOnly Property UI_Scheduler_Weekly_Days() As String
+        Public ReadOnly Property UI_Scheduler_Weekly_Days() As String
             Get
                 Return ResourceManager.GetString("UI_Scheduler_Weekly_Days", resourceCulture)
             End Get
@@ -989,7 +989,7 @@ Namespace My.Resources
         '''<summary>
         '''  Looks up a localized string similar to Select Fields: .
         '''</summary>
-        Friend ReadOnly Property UI_Select_Fields() As String
+        Public ReadOnly Property UI_Select_Fields() As String
             Get
                 Return ResourceManager.GetString("UI_Select_Fields", resourceCulture)
             End Get
@@ -998,7 +998,7 @@ Namespace My.Resources
         '''<summary>
         '''  Looks up a localized string similar to Refresh.
         '''</summary>
-        Friend ReadOnly Property UI_Status_Refresh() As String
+        Public ReadOnly Property UI_Status_Refresh() As String
             Get
                 Return ResourceManager.GetString("UI_Status_Refresh", resourceCulture)
             End Get
@@ -1007,7 +1007,7 @@ Namespace My.Resources
         '''<summary>
         '''  Looks up a localized string similar to Ready.
         '''</summary>
-        Friend ReadOnly Property UI_Statusbar_Information_Ready() As String
+        Public ReadOnly Property UI_Statusbar_Information_Ready() As String
             Get
                 Return ResourceManager.GetString("UI_Statusbar_Information_Ready", resourceCulture)
             End Get
