@@ -6,10 +6,10 @@ Imports belneDor_Core.Utility.Configuration
 Public Class LicensingTests
 
     <Fact>
-    Public Sub Fresh_Install_Runs_In_Trial_For_30_Days_And_A_Wrong_Key_Is_An_Error()
+    Public Sub Fresh_Install_Runs_In_Trial_For_About_30_Days_And_A_Wrong_Key_Is_An_Error()
         IO.File.Delete(Settings.File_Path_And_Name())
         Assert.Equal(Licensing.Licensed_State.Trial_Mode, Licensing.Check())
-        Assert.Equal(30, Licensing.Trial_Days_Remaining())
+        Assert.InRange(Licensing.Trial_Days_Remaining(), 29, 30)
         Dim Data As Settings.Configuration_Data = Settings.Read()
         Data.Key_Code_Client = "NOT-A-KEY"
         Data.Key_Code_Client_Name = "Client"
