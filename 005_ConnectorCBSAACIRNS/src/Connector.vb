@@ -429,17 +429,17 @@ Partial Public Class Connector
                         System.IO.Directory.CreateDirectory(String.Concat(m_Configuration.Source_Folder, "\Converted\"))
                     End If
 
-                    If System.IO.File.Exists(String.Concat(m_Configuration.Source_Folder, "\Source\", Split(File, "\").Last.ToString())) = True Then
-                        System.IO.File.Delete(String.Concat(m_Configuration.Source_Folder, "\Source\", Split(File, "\").Last.ToString()))
+                    If System.IO.File.Exists(String.Concat(m_Configuration.Source_Folder, "\Source\", IO.Path.GetFileName(File))) = True Then
+                        System.IO.File.Delete(String.Concat(m_Configuration.Source_Folder, "\Source\", IO.Path.GetFileName(File)))
                     End If
 
                     ' File.Move throws when the destination already exists, so an earlier archived
                     ' copy with the same name is deleted first and the newest file always replaces
                     ' it.
-                    IO.File.Move(File, String.Concat(m_Configuration.Source_Folder, "\Source\", Split(File, "\").Last.ToString()))
+                    IO.File.Move(File, String.Concat(m_Configuration.Source_Folder, "\Source\", IO.Path.GetFileName(File)))
 
                     'Write the parsed data to the converted folder
-                    belneDor_Core.Utility.XML.Write_XML_To_Disk(String.Concat(m_Configuration.Source_Folder, "\Converted\"), String.Concat(Split(File, "\").Last.ToString(), ".xml"), Parsed_Data)
+                    belneDor_Core.Utility.XML.Write_XML_To_Disk(String.Concat(m_Configuration.Source_Folder, "\Converted\"), String.Concat(IO.Path.GetFileName(File), ".xml"), Parsed_Data)
 
 
                     Log_Message_Robust("Execute", "Moved File", Log_Entry_Type.Execution, "File:: " & File.ToString())
@@ -503,6 +503,14 @@ Partial Public Class Connector
 
     End Function
 
+    ''' <summary>
+    ''' No parser is written for this type (Get_Document_Type never returns it), so it is treated
+    ''' as any type without a parser.
+    ''' </summary>
+    Private Shared Function Parse_ACI_RNS_97B(ByVal file_Array() As String) As String
+        Throw New NotImplementedException
+    End Function
+
     Private Shared Function Parse_ACI_RNS_96A(ByVal file_Array() As String) As String
         Dim Split_Array() As String
 
@@ -562,7 +570,7 @@ Partial Public Class Connector
                             Parsed_ACI_RNS_D96A_Structure_Head.UNB_Preparation_Time = ""
                         End If
 
-                        If Split_Array(5).ToString().Contains("++") Then
+                        If file_Array(Array_index).Contains("++") Then
                             Parsed_ACI_RNS_D96A_Structure_Head.UNB_Interchange_Reference_Number = Split_Array(5).ToString()
                             Parsed_ACI_RNS_D96A_Structure_Head.UNB_App_Reference = Split_Array.Last.ToString
                         Else
@@ -691,8 +699,7 @@ Partial Public Class Connector
                         ElseIf SplitArray_Array.Count = 3 Then
                             Parsed_ACI_RNS_D96A_Structure_Body(Parsed_ACI_RNS_D96A_Structure_Body.Length - 1).ERP_Message = SplitArray_Array(0).ToString()
                             Parsed_ACI_RNS_D96A_Structure_Body(Parsed_ACI_RNS_D96A_Structure_Body.Length - 1).ERP_Message_Sub_Item = SplitArray_Array(1).ToString()
-                            Parsed_ACI_RNS_D96A_Structure_Body(Parsed_ACI_RNS_D96A_Structure_Body.Length - 1).ERP_Message_Sub_Item = SplitArray_Array(2).ToString()
-                            Parsed_ACI_RNS_D96A_Structure_Body(Parsed_ACI_RNS_D96A_Structure_Body.Length - 1).ERP_Message_Item_Number = SplitArray_Array(3).ToString()
+                            Parsed_ACI_RNS_D96A_Structure_Body(Parsed_ACI_RNS_D96A_Structure_Body.Length - 1).ERP_Message_Item_Number = SplitArray_Array(2).ToString()
                         Else
                             Throw New NotImplementedException
                         End If
