@@ -5,13 +5,12 @@ using System.IO;
 using Microsoft.VisualBasic;
 using Microsoft.VisualBasic.CompilerServices;
 using belneDor_Core.Data;
-using belneDor_Core.Data.File;
 using Ionic.Zip;
 using Ionic.Crc;
 using Ionic.Zlib;
 using belneDor_Core.Utility.Configuration;
-using belneDor_Core.Process.Execution;
-using belneDor_Core.Scheduler.Queue;
+using static belneDor_Core.Process.Execution;
+using static belneDor_Core.Scheduler.Queue;
 using System.Windows.Forms;
 
 namespace Connector_Log_Mgt {
@@ -134,7 +133,7 @@ namespace Connector_Log_Mgt {
                                         Directory.CreateDirectory(dr["Destination Folder"].ToString());
                                     }
                                     Zip_Compress(dr["Log File"].ToString());
-                                    System.IO.File.Move(dr["Log File"].ToString()+".zip",dr["Destination Folder"].ToString()+"\\"+Strings.Split(dr["Log File"].ToString(),"\\",-1,CompareMethod.Text).Last().ToString()+"-"+Strings.Format(DateAndTime.Now,"yyyyMMdd HHmmss")+".zip");
+                                    System.IO.File.Move(dr["Log File"].ToString()+".zip",dr["Destination Folder"].ToString()+"\\"+System.IO.Path.GetFileName(dr["Log File"].ToString())+"-"+Strings.Format(DateAndTime.Now,"yyyyMMdd HHmmss")+".zip");
                                 }
                                 if(System.IO.File.Exists(dr["Log File"].ToString())){
                                     System.IO.File.Delete(dr["Log File"].ToString());
