@@ -4,7 +4,7 @@ Imports System.Net
 Imports belneDor_Core.Data
 Imports belneDor_Core.Process.Execution
 Imports belneDor_Core.Utility.XML
-Imports belneDor_Core.Utility.Configuration
+Imports belneDor_Core.Utility.Configuration.Connectors
 
 
 Public Class Connector
@@ -386,7 +386,7 @@ Public Class Connector
                 ' GetFiles is top level only, so files already moved into UPLOADED are not sent
                 ' again.
                 For Each f As String In Directory.GetFiles(dr("Upload Folder") & "\")
-                    fileName = Split(f, "\", , CompareMethod.Text).Last.ToString
+                    fileName = Path.GetFileName(f)
                     Dim FTP As Net.FtpWebRequest
                     FTP = CType(FtpWebRequest.Create(dr("FTP Site") & "/" & fileName), FtpWebRequest)
                     FTP.Method = Net.WebRequestMethods.Ftp.UploadFile
