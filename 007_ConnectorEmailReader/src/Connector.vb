@@ -371,8 +371,8 @@ Public Class Connector
             ' Only To recipients are matched, and the string comparison is case-sensitive. A
             ' message that lists the configured address more than once is handled once per match.
             For Each to_entity As InternetAddress In message.To
-                filter = New MailboxAddress(dr("Email Address").ToString)
-                [from] = New MailboxAddress(dr("Filter on From").ToString)
+                filter = New MailboxAddress("", dr("Email Address").ToString)
+                [from] = New MailboxAddress("", dr("Filter on From").ToString)
                 If CType(to_entity, MailboxAddress).Address = filter.Address Then
                     ' Only the first From address is compared. An empty filter accepts any sender.
                     If dr("Filter on From").ToString = "" OrElse CType(message.From(0), MailboxAddress).Address = [from].Address Then
@@ -414,7 +414,7 @@ Public Class Connector
                                         ' of the same name, and a missing name makes the call
                                         ' throw.
                                         Using stream As FileStream = New FileStream(Path_Inside_Folder(dr("Output Folder").ToString & "\" & dr("This_Item_Name").ToString & "\attachments\", fileEntity.ContentDisposition.FileName), FileMode.Create, FileAccess.Write)
-                                            CType(fileEntity, MimePart).ContentObject.DecodeTo(stream)
+                                            CType(fileEntity, MimePart).Content.DecodeTo(stream)
                                         End Using
                                     Next
                                 End If

@@ -66,7 +66,7 @@ Public Class Settings
         Try
             ' The file path comes from the connector name in the resources, so Read and Save
             ' always open the same file.
-            l_Config_Path_And_File_Name = Configuration.Connectors.File_Path_And_Name(My.Resources.Connector_Name)
+            l_Config_Path_And_File_Name = belneDor_Core.Utility.Configuration.Connectors.File_Path_And_Name(My.Resources.Connector_Name)
                 ' An existing file is never overwritten here. Create runs only when no file is
                 ' present.
                 If Not My.Computer.FileSystem.FileExists(l_Config_Path_And_File_Name) Then
@@ -134,7 +134,7 @@ Public Class Settings
         Try
             ' Unlike Read, Save does not create a missing file. ReadXml then throws and Save
             ' returns False.
-            l_Config_Path_And_File_Name = Configuration.Connectors.File_Path_And_Name(My.Resources.Connector_Name)
+            l_Config_Path_And_File_Name = belneDor_Core.Utility.Configuration.Connectors.File_Path_And_Name(My.Resources.Connector_Name)
 
             ' Read configuration file into local dataset.
             l_Configuration_DataSet = New DataSet("Configuration")
