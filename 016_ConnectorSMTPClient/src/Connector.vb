@@ -513,7 +513,7 @@ Public Class Connector
 
         ' Every file is sent before any is moved. An exception on one send skips the remaining
         ' sends and the archive loop, so no file leaves the folder and files already sent go out
-        ' again on the next due run. Both Catch blocks discard the error.
+        ' again on the next due run. The error is logged.
         Try
 
             'Send to smtp.
@@ -527,7 +527,7 @@ Public Class Connector
                     override_send = False
 
                     'Per file we need to rebuild the message and send it. 
-                    file_name = Split(source_file, "\", , CompareMethod.Text).Last.ToString
+                    file_name = Path.GetFileName(source_file)
                     ' ".htm" is a case-sensitive substring test, so ".html" also matches and
                     ' ".HTM" does not.
                     If file_name.Contains(".htm") Then
@@ -610,6 +610,7 @@ Public Class Connector
                     ' For an override, Right keeps what follows the first end tag. A 300-character
                     ' file with a 25-character tag at index 100 yields its last 175 characters as
                     ' the body.
+                    msg.Attachments.Clear()
                     If dr("Attachments in Body").ToString.ToUpper = "TRUE" Or file_name.Contains(".htm") Or override_send Then
 
                         'If the Body only contains dispatch information this section of the logic will read the proper content for the message.
@@ -625,8 +626,7 @@ Public Class Connector
                     Else
 
                         msg.Body = body
-                        'Here we need to reset the Attachments and add the current one.
-                        msg.Attachments.Clear()
+                        'Here we add the current file as the one attachment.
                         msg.Attachments.Add(New Attachment(source_file))
 
                     End If
@@ -643,7 +643,7 @@ Public Class Connector
                 'Move or Delete Files from Source.
                 For Each source_file As String In files_in_Folder
                     If Not dr("Archive Folder").ToString = "" Then
-                        file_name = Split(source_file, "\", , CompareMethod.Text).Last.ToString
+                        file_name = Path.GetFileName(source_file)
                         ' An existing archive file of the same name is not overwritten. The source
                         ' is deleted and the earlier archived copy kept. With no Archive Folder
                         ' every sent file is deleted.
@@ -659,10 +659,8 @@ Public Class Connector
 
             End If
 
-        Catch ext As SmtpException
-
         Catch ex As Exception
-
+            Log_Message_Error_Operational("Send_Email_Move_Files", ex)
         End Try
 
     End Sub

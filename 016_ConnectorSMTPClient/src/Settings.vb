@@ -9,7 +9,7 @@ Public Class Settings
             ' On first run this writes a default file with one connector row and one sample
             ' endpoint, so ReadXml below always has a file to load.
             If My.Computer.FileSystem.FileExists(l_Configuration_Path_And_File_Name) = False Then Create(l_Configuration_Path_And_File_Name)
-            Dim l_DataSet As New Data.DataSet("Configuration")
+            Dim l_DataSet As New System.Data.DataSet("Configuration")
             l_DataSet.ReadXml(l_Configuration_Path_And_File_Name)
             Dim l_DataTable1 As DataTable = l_DataSet.Tables("Connector")
             Dim l_DataTable2 As DataTable = l_DataSet.Tables("Endpoint_Table")
@@ -47,7 +47,7 @@ Public Class Settings
         Dim Return_Value As Boolean = True
         Try
             Dim l_Configuration_Path_And_File_Name As String = Utility.Configuration.Connectors.File_Path_And_Name(My.Resources.Connector_Name)
-            Dim l_DataSet As New Data.DataSet("Configuration")
+            Dim l_DataSet As New System.Data.DataSet("Configuration")
             ' Save does not create a missing file. In that case the read fails and Save returns
             ' False.
             l_DataSet.ReadXml(l_Configuration_Path_And_File_Name)
