@@ -1,3 +1,4 @@
+Imports belneDor_Core.Data
 Imports belneDor_Core.Data.Logging
 Imports belneDor_Core.Process.Execution
 Imports belneDor_Core.Scheduler.Queue
@@ -10,7 +11,7 @@ Imports System.Net
 Imports System.Text
 
 Public Class Connector
-   Private Shared m_Configuration As Configuration_Data
+   Private Shared m_Configuration As Settings.Configuration_Data
    Private Shared m_Execution_Command As Execution_Command
    Private Shared Cyvitix_Session_ID As String = ""
    Public Shared ReadOnly Property Key() As String
@@ -77,9 +78,8 @@ Public Class Connector
          Log_Message("Execute", "Create CyvitixSessionID Response.", Log_Entry_Type.Event_Record, "Session Request Response = " & Cyvitix_Session_ID)
 
          ' Index lp picks both the folder and its SOAP action, so both lists must give entries
-         ' in the same order. The loop stops one short of the list end: "A,B," splits into
-         ' three entries and only A and B are visited.
-         While lp < folderList.Count - 1
+         ' in the same order. Every entry is visited; an empty one is skipped below.
+         While lp < folderList.Count
 
 
             If folderList(lp).ToString.Length > 0 Then
@@ -94,7 +94,7 @@ Public Class Connector
                   If Right(strFile, 4) = ".xml" Then
                      'Paths is in the config file, file infolder and pick an event(row) ignore base file
 
-                     _outFile = Replace(Split(strFile, "\", -1, CompareMethod.Text).Last, ".xml", "-out-" & Format(Now(), "yyyyMMdd HH.mm.ss.fff").ToString & ".xml", 1, -1, CompareMethod.Text)
+                     _outFile = Replace(Path.GetFileName(strFile), ".xml", "-out-" & Format(Now(), "yyyyMMdd HH.mm.ss.fff").ToString & ".xml", 1, -1, CompareMethod.Text)
                      Dim _inFile As String = folderList(lp) & "\" & _outFile
 
                      Log_Message_Robust("Execute", "Run Date Set.", Log_Entry_Type.Event_Record, "This_Run_Date :: " & m_Execution_Command.This_Run_Date.ToString)
@@ -248,6 +248,7 @@ Public Class Connector
          ' instead of being thrown. Callers can only tell a failed call by its text.
          Dim strm As Stream = CType(req.GetResponse, HttpWebResponse).GetResponseStream
          result = New StreamReader(strm).ReadToEnd()
+         strm.Close()
       Catch ex As Exception
          result = ex.Message
       End Try
