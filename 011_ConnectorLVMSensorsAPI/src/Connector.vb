@@ -232,7 +232,11 @@ Public Class Connector
                     If Not IsNothing(Unit_Data_Response) Then
                         Dim ds_Unit = New DataSet()
                         ds_Unit = XML.Create_Data_Set_From_XML_String(Unit_Data_Response, "LVM_V2_Unit")
-                        m_Execution_Command.Records_Returned = ds_Unit.Tables("LVM_V2_Unit_Out").Rows.Count
+                        If ds_Unit.Tables.Count > 0 Then
+                            m_Execution_Command.Records_Returned = ds_Unit.Tables("LVM_V2_Unit_Out").Rows.Count
+                        Else
+                            m_Execution_Command.Records_Returned = 0
+                        End If
                         If m_Execution_Command.Records_Returned > 0 Then
                             ' Write_Settings stamps and saves the run date only when the set
                             ' has rows. An empty result leaves the saved date alone, so the
@@ -476,14 +480,9 @@ Public Class Connector
                 ElseIf Not IsNothing(lvmOut.Sensors) AndAlso IsNothing(lvmOut.Groups) Then
                     For Each Sensor_outList In lvmOut.Sensors
 
-                        ' Each sensor is parsed from its ToString text. After "{[[" and "]]}"
-                        ' are removed, the text is split on commas: the first piece without
-                        ' "[" is the name, and the second without "]" is the value. For
-                        ' "[temp,21]" that gives "temp" and "21". Text after a second comma is
-                        ' dropped, and text with no comma throws, which fails the whole fetch.
-                        Dim sensor As String = Replace(Replace(Sensor_outList.ToString(), "{[[", ""), "]]}", "")
-                        SensorName = Replace((Split(sensor, ",")(0).ToString()), "[", "")
-                        SensorValue = Replace((Split(sensor, ",")(1).ToString()), "]", "")
+                        ' Each sensor's name and value are taken as the service sent them.
+                        SensorName = Sensor_outList.Key
+                        SensorValue = Sensor_outList.Value
 
                         'Sensorkey = name,value
                         dt.Rows.Add(lvmOut.Id _
@@ -529,9 +528,8 @@ Public Class Connector
                     Next
                 ElseIf Not IsNothing(lvmOut.Sensors) AndAlso Not IsNothing(lvmOut.Groups) Then
                     For Each Sensor_outList In lvmOut.Sensors
-                        Dim sensor As String = Replace(Replace(Sensor_outList.ToString(), "{[[", ""), "]]}", "")
-                        SensorName = Replace((Split(sensor, ",")(0).ToString()), "[", "")
-                        SensorValue = Replace((Split(sensor, ",")(1).ToString()), "]", "")
+                        SensorName = Sensor_outList.Key
+                        SensorValue = Sensor_outList.Value
 
                         For Each Group_out In lvmOut.Groups
 

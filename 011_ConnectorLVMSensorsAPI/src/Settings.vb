@@ -279,9 +279,8 @@ Public Class Settings
         Public unit_Enabled As Boolean
         Public interval_Enabled As Boolean
         Public Sub New(ByVal l_Service_URI As String, ByVal l_Customer_Key As String)
-            ' Clears every field first, so unit_Enabled and interval_Enabled stay False here,
-            ' unlike the True defaults of a new file row.
-            Me = Nothing
+            ' Fields not set here keep their defaults, so unit_Enabled and interval_Enabled stay
+            ' False here, unlike the True defaults of a new file row.
             Me.Configured = False
             Me.Service_Unit_URI = My.Settings.Web_Service_Unit_URI
             Me.Service_Unit_Interval_URI = My.Settings.Web_Service_Unit_Interval_URI
