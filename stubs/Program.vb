@@ -10,6 +10,7 @@ Public Class Program
     Public Shared Sub Main()
         Serve(8081, AddressOf Cyvitix.Handle)
         Serve(8082, AddressOf LVM.Handle)
+        Serve(8083, AddressOf LORDATIX.Handle)
         Console.WriteLine("stand-ins ready")
         Threading.Thread.Sleep(Threading.Timeout.Infinite)
     End Sub

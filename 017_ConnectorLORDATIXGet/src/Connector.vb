@@ -143,11 +143,6 @@ Public Class Connector
         ' as active.
         If nextRunDate < Now AndAlso dr("Active").ToString = "True" Then
 
-          ' The stamp is stored in the same "yyyyMMdd HH.mm.ss.fff" pattern that ParseExact
-          ' expects here and in LORDATIX_XML_Request. Changing one pattern without the others makes the
-          ' next run throw. The row is stamped before the request is sent, so a failed request
-          ' still counts as a run.
-          dr("Last_Run_Date") = Format(Now, "yyyyMMdd HH.mm.ss.fff").ToString
 
           output_File_Name = This_Item_Name & "-out-" & Format(Now, "yyyyMMdd HH.mm.ss.fff").ToString & ".xml"
           ' A non-empty per-row "Output Folder" overrides the configured Output_Folder for this
@@ -168,6 +163,11 @@ Public Class Connector
 
             If m_Configuration.Call_Service = True Then
               data = Data_From_Service_Resource(dr("Portlet_Name(.xml)").ToString, output_Folder, dr)
+              ' The stamp is stored in the same "yyyyMMdd HH.mm.ss.fff" pattern that ParseExact
+              ' expects here and in LORDATIX_XML_Request. Changing one pattern without the others
+              ' makes the next run throw. The row is stamped once the request, which reads the old
+              ' stamp as its start time, has been answered, so a failed request still counts as a run.
+              dr("Last_Run_Date") = Format(Now, "yyyyMMdd HH.mm.ss.fff").ToString
               Log_Message_Robust("Execute", "Loaded Data Using Web Service.", belneDor_Core.Data.Logging.Log_Entry_Type.Information, "String Length Returned :: " & data.Length)
             Else
               Log_Message_Robust("Execute", "Loaded Data Using Sample Row.", belneDor_Core.Data.Logging.Log_Entry_Type.Information, "String Length Returned :: " & data.Length)
@@ -183,12 +183,12 @@ Public Class Connector
                 Write_Settings(belneDor_Core.Utility.XML.Create_Data_Table_From_XML_String(data, "row"))
                 If InStr(data.ToUpper, "ERROR") > 0 Then
                   ' Error answers are kept under an "ERROR-" prefix next to normal output.
-                  belneDor_Core.Utility.XML.Write_XML_To_Disk(m_Configuration.Output_Folder, "ERROR-" & output_File_Name, data)
+                  belneDor_Core.Utility.XML.Write_XML_To_Disk(output_Folder, "ERROR-" & output_File_Name, data)
                 End If
                 ' When the answer contains ERROR, or the file cannot be written, control falls to
                 ' the Else branch. That branch throws, which ends the whole loop, so later
                 ' portlets wait for the next run.
-                If InStr(data.ToUpper, "ERROR") = 0 AndAlso belneDor_Core.Utility.XML.Write_XML_To_Disk(m_Configuration.Output_Folder, output_File_Name, data) = True Then
+                If InStr(data.ToUpper, "ERROR") = 0 AndAlso belneDor_Core.Utility.XML.Write_XML_To_Disk(output_Folder, output_File_Name, data) = True Then
                   Select Case m_Execution_Command.Return_Data_As
                     Case Execution_Return_Type.XML
                       m_Execution_Command.Data_XML_String = belneDor_Core.Utility.XML.Read(output_File_Path_And_Name)
@@ -218,7 +218,7 @@ Public Class Connector
             End If
           Else
             ' A row with no portlet name gets a fixed error file instead of a service call.
-            belneDor_Core.Utility.XML.Write_XML_To_Disk(m_Configuration.Output_Folder, "ERROR-" & output_File_Name, "<?xml version=" + Chr(34) + "1.0" + Chr(34) + " standalone=" + Chr(34) + "True" + Chr(34) + "?>" + vbCrLf + "<ERROR> File doesn't exist. </ERROR>")
+            belneDor_Core.Utility.XML.Write_XML_To_Disk(output_Folder, "ERROR-" & output_File_Name, "<?xml version=" + Chr(34) + "1.0" + Chr(34) + " standalone=" + Chr(34) + "True" + Chr(34) + "?>" + vbCrLf + "<ERROR> File doesn't exist. </ERROR>")
           End If
         End If
       Next
@@ -261,7 +261,7 @@ Public Class Connector
             ' Every ".xml" in the bare file name is replaced with a stamped suffix. For example,
             ' "orders.xml" becomes "orders-out-<yyyyMMdd HH.mm.ss.fff>.xml". The millisecond stamp
             ' keeps names distinct, because File.Move throws if the target already exists.
-            output_File_Name = Replace(Split(xmlFileName, "\").Last, ".xml", "-out-" & Format(Now, "yyyyMMdd HH.mm.ss.fff").ToString & ".xml")
+            output_File_Name = Replace(Path.GetFileName(xmlFileName), ".xml", "-out-" & Format(Now, "yyyyMMdd HH.mm.ss.fff").ToString & ".xml")
             input_File_Path_And_Name = m_Configuration.Upload_Folder & "\" & output_File_Name
             Log_Message_Robust("Execute", "Run Date Set.", belneDor_Core.Data.Logging.Log_Entry_Type.Information, "This_Run_Date :: " & m_Execution_Command.This_Run_Date.ToString)
             If My.Computer.FileSystem.FileExists(xmlFileName) Then
@@ -274,10 +274,9 @@ Public Class Connector
                 Log_Message_Robust("Execute", "Loaded Data Using Sample Row. NOT USED", belneDor_Core.Data.Logging.Log_Entry_Type.Information, "String Length Returned :: " & data.Length)
               End If
 
-              ' String.Contains is ordinal and case-sensitive, and Option Compare Text does not
-              ' change that. Only the lower-case word "error" sends a file to ERRORS here, unlike
-              ' the upper-cased InStr check in Execute.
-              If Not IsNothing(data) AndAlso Not data.Contains("error") Then
+              ' The reply is upper-cased first, so "error" in any case sends a file to ERRORS, like
+              ' the InStr check in Execute.
+              If Not IsNothing(data) AndAlso Not data.ToUpper.Contains("ERROR") Then
                 If Not Directory.Exists(m_Configuration.Upload_Folder & "\" & "UPLOADED\") Then
                   Directory.CreateDirectory(m_Configuration.Upload_Folder & "\" & "UPLOADED\")
                 End If
@@ -315,18 +314,18 @@ Public Class Connector
     Dim Start_Of_Time_Frame As DateTime
     Dim End_Of_Time_Frame As DateTime
 
-    If dr("Last_Run_Date").ToString = "0" Then
-      ' Without a previous run, the window starts one day before now.
+    If dr("Last_Run_Date").ToString = "0" OrElse dr("Last_Run_Date").ToString = "" Then
+      ' Without a previous run ("0" or empty, as in Execute), the window starts one day before now.
       Start_Of_Time_Frame = Now.AddDays(-1).ToUniversalTime
     Else
       Start_Of_Time_Frame = DateTime.ParseExact(dr("Last_Run_Date").ToString, "yyyyMMdd HH.mm.ss.fff", Nothing)
     End If
     End_Of_Time_Frame = m_Execution_Command.This_Run_Date.ToUniversalTime
 
-    ' Only Param1 to Param9 are substituted. Each ParamN text is replaced with ValueN before the
+    ' Param1 to Param10 are substituted. Each ParamN text is replaced with ValueN before the
     ' fixed placeholders below, so a value that itself contains "{Username}" or similar is filled
     ' in as well.
-    While i < 10
+    While i <= 10
       If Not dr("Param" & i).ToString = "" Then
         XML_Request = XML_Request.Replace(dr("Param" & i).ToString, dr("Value" & i).ToString)
       End If
