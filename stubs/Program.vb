@@ -11,6 +11,7 @@ Public Class Program
         Serve(8081, AddressOf Cyvitix.Handle)
         Serve(8082, AddressOf LVM.Handle)
         Serve(8083, AddressOf LORDATIX.Handle)
+        Serve(8084, AddressOf AldaTix.Handle)
         Console.WriteLine("stand-ins ready")
         Threading.Thread.Sleep(Threading.Timeout.Infinite)
     End Sub
@@ -35,6 +36,7 @@ Public Class Program
                     End Try
                     Dim Bytes As Byte() = Text.Encoding.UTF8.GetBytes(Answer.Body)
                     Context.Response.StatusCode = Answer.Status
+                    Context.Response.Headers.Add(Answer.Headers)
                     Context.Response.ContentType = Answer.Content_Type
                     Context.Response.ContentLength64 = Bytes.Length
                     Context.Response.OutputStream.Write(Bytes, 0, Bytes.Length)
@@ -60,6 +62,7 @@ Public Class Response
     Public Status As Integer
     Public Body As String
     Public Content_Type As String
+    Public Headers As New Specialized.NameValueCollection
 
     Public Sub New(ByVal l_Status As Integer, ByVal l_Body As String, Optional ByVal l_Content_Type As String = "text/xml; charset=utf-8")
         Status = l_Status

@@ -255,7 +255,7 @@ Public Class Configuration
                 '   Save data from grid.
                 Field_List.EndEdit()
                 '   Need to specific header("Fields") and row("Field").
-                .Field_Definition_XML = XML.Create_XML_String_From_Data_Table(Field_List.DataSource, "Fields", "Field")
+                .Field_Definition_XML = XML.Create_XML_String_From_Data_Table(CType(Field_List.DataSource, DataTable).Copy, "Fields", "Field")
 
                 '   Save the configuration to permenant storage.
                 Settings.Save(m_Configuration, "")

@@ -17,7 +17,7 @@ Public Class Connector
 
 #Region " Member Variables "
 
-	Private Shared m_Configuration As Configuration_Data
+	Private Shared m_Configuration As Settings.Configuration_Data
 	Private Shared m_Execution_Command As Execution_Command
 
 #End Region
