@@ -212,7 +212,7 @@ Public Class Connector
                     ' the call fails. Either way this run ends in the catch below, and the saved
                     ' settings are left unchanged.
                     XML_Data = Data_From_Service_Resource(m_Configuration)
-                    Log_Message_Robust(" Execute", " Loaded Data Using Web Service.", Data.Logging.Log_Entry_Type.Informational_Message, " String Length Returned::  " & XML_Data.Length)
+                    Log_Message_Robust(" Execute", " Loaded Data Using Web Service.", Data.Logging.Log_Entry_Type.Informational_Message, " String Length Returned::  " & Len(XML_Data))
                 Else
                     XML_Data = Nothing
                     Log_Message_Robust("Execute", "Call_Service Is False", Data.Logging.Log_Entry_Type.Informational_Message, "String Length Returned :: 0")
@@ -250,6 +250,10 @@ Public Class Connector
                         ' next dequeue2 therefore starts after this batch even if a writer thread
                         ' below fails.
                         Write_Settings(Utility.XML.Create_Data_Table_From_XML_String(XML_Data, "tran"))
+                        ' The writer threads get their own copies: XML_Data and m_Configuration are
+                        ' cleared below while the threads may still be starting.
+                        Dim Writer_Data As String = XML_Data
+                        Dim Writer_Folder As String = m_Configuration.Output_Folder
 
                         ' check to see if xml data has an error tag. if so, send it to a separate directory.
                         If InStr(XML_Data.ToUpper, "ERROR", CompareMethod.Text) > 0 Then
@@ -264,7 +268,7 @@ Public Class Connector
                             ' be returned to the host before the files exist. Errors from these
                             ' threads may be appended to it after that. Background threads stop
                             ' when the process exits, which leaves their file unwritten.
-                            Dim t = New Threading.Thread(Sub() call_fix_t2120(XML_Data, XML_FileName, m_Configuration.Output_Folder))
+                            Dim t = New Threading.Thread(Sub() call_fix_t2120(Writer_Data, XML_FileName, Writer_Folder))
                             t.IsBackground = True
                             t.Start()
                             ' This is logged as soon as the thread starts, not when its file is
@@ -274,7 +278,7 @@ Public Class Connector
 
                         If InStr(XML_Data, "T.2.06.0", CompareMethod.Text) > 0 Then
                             Log_Message_Robust("BraviTra", "Begin Thread T.2.06.0 write", Data.Logging.Log_Entry_Type.Informational_Message, "")
-                            Dim t = New Threading.Thread(Sub() call_fix_t2060(XML_Data, XML_FileName, m_Configuration.Output_Folder))
+                            Dim t = New Threading.Thread(Sub() call_fix_t2060(Writer_Data, XML_FileName, Writer_Folder))
                             t.IsBackground = True
                             t.Start()
 
@@ -283,7 +287,7 @@ Public Class Connector
 
                         If InStr(XML_Data, "T.3.04.0", CompareMethod.Text) > 0 Then
                             Log_Message_Robust("BraviTra", "Begin Thread T.3.04.0 write", Data.Logging.Log_Entry_Type.Informational_Message, "")
-                            Dim t = New Threading.Thread(Sub() call_fix_t3040(XML_Data, XML_FileName, m_Configuration.Output_Folder))
+                            Dim t = New Threading.Thread(Sub() call_fix_t3040(Writer_Data, XML_FileName, Writer_Folder))
                             t.IsBackground = True
                             t.Start()
                             Log_Message_Robust("BraviTra", "Return From Thread T.3.04.0 write", Data.Logging.Log_Entry_Type.Informational_Message, "")
@@ -291,7 +295,7 @@ Public Class Connector
 
                         If InStr(XML_Data, "T.2.05.0", CompareMethod.Text) > 0 Then
                             Log_Message_Robust("BraviTra", "Begin Thread T.2.05.0 write", Data.Logging.Log_Entry_Type.Informational_Message, "")
-                            Dim t = New Threading.Thread(Sub() call_fix_t2050(XML_Data, XML_FileName, m_Configuration.Output_Folder))
+                            Dim t = New Threading.Thread(Sub() call_fix_t2050(Writer_Data, XML_FileName, Writer_Folder))
                             t.IsBackground = True
                             t.Start()
                             Log_Message_Robust("BraviTra", "Return From  Thread T.2.05.0 write", Data.Logging.Log_Entry_Type.Informational_Message, "")
@@ -299,7 +303,7 @@ Public Class Connector
 
                         If InStr(XML_Data, "T.4.01.0", CompareMethod.Text) > 0 Then
                             Log_Message_Robust("BraviTra", "Begin Thread T.4.01.0 write", Data.Logging.Log_Entry_Type.Informational_Message, "")
-                            Dim t = New Threading.Thread(Sub() call_fix_t4010(XML_Data, XML_FileName, m_Configuration.Output_Folder))
+                            Dim t = New Threading.Thread(Sub() call_fix_t4010(Writer_Data, XML_FileName, Writer_Folder))
                             t.IsBackground = True
                             t.Start()
                             Log_Message_Robust("BraviTra", "Return From  Thread T.4.01.0 write", Data.Logging.Log_Entry_Type.Informational_Message, "")
