@@ -13,6 +13,7 @@ Public Class Program
         Serve(8083, AddressOf LORDATIX.Handle)
         Serve(8084, AddressOf AldaTix.Handle)
         Serve(8085, AddressOf OTS.Handle)
+        Serve(8086, AddressOf TMM.Handle)
         Console.WriteLine("stand-ins ready")
         Threading.Thread.Sleep(Threading.Timeout.Infinite)
     End Sub

@@ -556,6 +556,640 @@ Namespace TMMWebSvcsService
     End Class
     
     ''' <summary>
+    ''' Message template as createMacro sends it and getMacro and getMacroList return it; direction and
+    ''' number identify it.
+    ''' </summary>
+    <System.CodeDom.Compiler.GeneratedCodeAttribute("System.Xml", "4.6.1064.2"),  _
+     System.SerializableAttribute(),  _
+     System.Diagnostics.DebuggerStepThroughAttribute(),  _
+     System.ComponentModel.DesignerCategoryAttribute("code"),  _
+     System.Xml.Serialization.XmlTypeAttribute([Namespace]:="http://datatype.qtracswebws")>  _
+    Public Class MacroDefinition
+        Inherits Object
+        Implements System.ComponentModel.INotifyPropertyChanged
+        
+        Private descriptionField As String
+        
+        Private directionField As String
+        
+        Private nameField As String
+        
+        Private numberField As Integer
+        
+        '''<remarks/>
+        <System.Xml.Serialization.XmlElementAttribute(Form:=System.Xml.Schema.XmlSchemaForm.Unqualified, IsNullable:=true, Order:=0)>  _
+        Public Property description() As String
+            Get
+                Return Me.descriptionField
+            End Get
+            Set
+                Me.descriptionField = value
+                Me.RaisePropertyChanged("description")
+            End Set
+        End Property
+        
+        '''<remarks/>
+        <System.Xml.Serialization.XmlElementAttribute(Form:=System.Xml.Schema.XmlSchemaForm.Unqualified, IsNullable:=true, Order:=1)>  _
+        Public Property direction() As String
+            Get
+                Return Me.directionField
+            End Get
+            Set
+                Me.directionField = value
+                Me.RaisePropertyChanged("direction")
+            End Set
+        End Property
+        
+        '''<remarks/>
+        <System.Xml.Serialization.XmlElementAttribute(Form:=System.Xml.Schema.XmlSchemaForm.Unqualified, IsNullable:=true, Order:=2)>  _
+        Public Property name() As String
+            Get
+                Return Me.nameField
+            End Get
+            Set
+                Me.nameField = value
+                Me.RaisePropertyChanged("name")
+            End Set
+        End Property
+        
+        '''<remarks/>
+        <System.Xml.Serialization.XmlElementAttribute(Form:=System.Xml.Schema.XmlSchemaForm.Unqualified, Order:=3)>  _
+        Public Property number() As Integer
+            Get
+                Return Me.numberField
+            End Get
+            Set
+                Me.numberField = value
+                Me.RaisePropertyChanged("number")
+            End Set
+        End Property
+        
+        Public Event PropertyChanged As System.ComponentModel.PropertyChangedEventHandler Implements System.ComponentModel.INotifyPropertyChanged.PropertyChanged
+        
+        Protected Sub RaisePropertyChanged(ByVal propertyName As String)
+            Dim propertyChanged As System.ComponentModel.PropertyChangedEventHandler = Me.PropertyChangedEvent
+            If (Not (propertyChanged) Is Nothing) Then
+                propertyChanged(Me, New System.ComponentModel.PropertyChangedEventArgs(propertyName))
+            End If
+        End Sub
+    End Class
+    
+    ''' <summary>
+    ''' Dictionary entry, identified by its xmlTag.
+    ''' </summary>
+    <System.CodeDom.Compiler.GeneratedCodeAttribute("System.Xml", "4.6.1064.2"),  _
+     System.SerializableAttribute(),  _
+     System.Diagnostics.DebuggerStepThroughAttribute(),  _
+     System.ComponentModel.DesignerCategoryAttribute("code"),  _
+     System.Xml.Serialization.XmlTypeAttribute([Namespace]:="http://datatype.qtracswebws")>  _
+    Public Class DictionaryEntry
+        Inherits Object
+        Implements System.ComponentModel.INotifyPropertyChanged
+        
+        Private descriptionField As String
+        
+        Private xmlTagField As String
+        
+        '''<remarks/>
+        <System.Xml.Serialization.XmlElementAttribute(Form:=System.Xml.Schema.XmlSchemaForm.Unqualified, IsNullable:=true, Order:=0)>  _
+        Public Property description() As String
+            Get
+                Return Me.descriptionField
+            End Get
+            Set
+                Me.descriptionField = value
+                Me.RaisePropertyChanged("description")
+            End Set
+        End Property
+        
+        '''<remarks/>
+        <System.Xml.Serialization.XmlElementAttribute(Form:=System.Xml.Schema.XmlSchemaForm.Unqualified, IsNullable:=true, Order:=1)>  _
+        Public Property xmlTag() As String
+            Get
+                Return Me.xmlTagField
+            End Get
+            Set
+                Me.xmlTagField = value
+                Me.RaisePropertyChanged("xmlTag")
+            End Set
+        End Property
+        
+        Public Event PropertyChanged As System.ComponentModel.PropertyChangedEventHandler Implements System.ComponentModel.INotifyPropertyChanged.PropertyChanged
+        
+        Protected Sub RaisePropertyChanged(ByVal propertyName As String)
+            Dim propertyChanged As System.ComponentModel.PropertyChangedEventHandler = Me.PropertyChangedEvent
+            If (Not (propertyChanged) Is Nothing) Then
+                propertyChanged(Me, New System.ComponentModel.PropertyChangedEventArgs(propertyName))
+            End If
+        End Sub
+    End Class
+    
+    ''' <summary>
+    ''' Fault detail of the service; a declared WSException fault reaches the caller as
+    ''' FaultException(Of WSException). Mono's WCF reads fault details with the data contract
+    ''' serializer only, so the data contract names the same element.
+    ''' </summary>
+    <System.CodeDom.Compiler.GeneratedCodeAttribute("System.Xml", "4.6.1064.2"),  _
+     System.Runtime.Serialization.DataContractAttribute(Name:="WSException", [Namespace]:="http://exception.sharedws"),  _
+     System.SerializableAttribute(),  _
+     System.Diagnostics.DebuggerStepThroughAttribute(),  _
+     System.ComponentModel.DesignerCategoryAttribute("code"),  _
+     System.Xml.Serialization.XmlTypeAttribute([Namespace]:="http://exception.sharedws")>  _
+    Public Class WSException
+        Inherits Object
+        Implements System.ComponentModel.INotifyPropertyChanged
+        
+        Private messageField As String
+        
+        '''<remarks/>
+        <System.Xml.Serialization.XmlElementAttribute(Form:=System.Xml.Schema.XmlSchemaForm.Unqualified, IsNullable:=true, Order:=0)>  _
+        Public Property message() As String
+            Get
+                Return Me.messageField
+            End Get
+            Set
+                Me.messageField = value
+                Me.RaisePropertyChanged("message")
+            End Set
+        End Property
+        
+        Public Event PropertyChanged As System.ComponentModel.PropertyChangedEventHandler Implements System.ComponentModel.INotifyPropertyChanged.PropertyChanged
+        
+        Protected Sub RaisePropertyChanged(ByVal propertyName As String)
+            Dim propertyChanged As System.ComponentModel.PropertyChangedEventHandler = Me.PropertyChangedEvent
+            If (Not (propertyChanged) Is Nothing) Then
+                propertyChanged(Me, New System.ComponentModel.PropertyChangedEventArgs(propertyName))
+            End If
+        End Sub
+    End Class
+    
+    <System.Diagnostics.DebuggerStepThroughAttribute(),  _
+     System.CodeDom.Compiler.GeneratedCodeAttribute("System.ServiceModel", "4.0.0.0"),  _
+     System.ComponentModel.EditorBrowsableAttribute(System.ComponentModel.EditorBrowsableState.Advanced),  _
+     System.ServiceModel.MessageContractAttribute(WrapperName:="createMacro", WrapperNamespace:="http://websvcs.qtracswebws", IsWrapped:=true)>  _
+    Public Class createMacroRequest
+        
+        <System.ServiceModel.MessageBodyMemberAttribute([Namespace]:="http://websvcs.qtracswebws", Order:=0),  _
+         System.Xml.Serialization.XmlElementAttribute(Form:=System.Xml.Schema.XmlSchemaForm.Unqualified, IsNullable:=true)>  _
+        Public macro As MacroDefinition
+        
+        Public Sub New()
+            MyBase.New
+        End Sub
+        
+        Public Sub New(ByVal macro As MacroDefinition)
+            MyBase.New
+            Me.macro = macro
+        End Sub
+    End Class
+    
+    <System.Diagnostics.DebuggerStepThroughAttribute(),  _
+     System.CodeDom.Compiler.GeneratedCodeAttribute("System.ServiceModel", "4.0.0.0"),  _
+     System.ComponentModel.EditorBrowsableAttribute(System.ComponentModel.EditorBrowsableState.Advanced),  _
+     System.ServiceModel.MessageContractAttribute(WrapperName:="createMacroResponse", WrapperNamespace:="http://websvcs.qtracswebws", IsWrapped:=true)>  _
+    Public Class createMacroResponse
+        
+        Public Sub New()
+            MyBase.New
+        End Sub
+    End Class
+    
+    <System.Diagnostics.DebuggerStepThroughAttribute(),  _
+     System.CodeDom.Compiler.GeneratedCodeAttribute("System.ServiceModel", "4.0.0.0"),  _
+     System.ComponentModel.EditorBrowsableAttribute(System.ComponentModel.EditorBrowsableState.Advanced),  _
+     System.ServiceModel.MessageContractAttribute(WrapperName:="deleteMacro", WrapperNamespace:="http://websvcs.qtracswebws", IsWrapped:=true)>  _
+    Public Class deleteMacroRequest
+        
+        <System.ServiceModel.MessageBodyMemberAttribute([Namespace]:="http://websvcs.qtracswebws", Order:=0),  _
+         System.Xml.Serialization.XmlElementAttribute(Form:=System.Xml.Schema.XmlSchemaForm.Unqualified, IsNullable:=true)>  _
+        Public direction As String
+        
+        <System.ServiceModel.MessageBodyMemberAttribute([Namespace]:="http://websvcs.qtracswebws", Order:=1),  _
+         System.Xml.Serialization.XmlElementAttribute(Form:=System.Xml.Schema.XmlSchemaForm.Unqualified)>  _
+        Public number As Integer
+        
+        Public Sub New()
+            MyBase.New
+        End Sub
+        
+        Public Sub New(ByVal direction As String, ByVal number As Integer)
+            MyBase.New
+            Me.direction = direction
+            Me.number = number
+        End Sub
+    End Class
+    
+    <System.Diagnostics.DebuggerStepThroughAttribute(),  _
+     System.CodeDom.Compiler.GeneratedCodeAttribute("System.ServiceModel", "4.0.0.0"),  _
+     System.ComponentModel.EditorBrowsableAttribute(System.ComponentModel.EditorBrowsableState.Advanced),  _
+     System.ServiceModel.MessageContractAttribute(WrapperName:="deleteMacroResponse", WrapperNamespace:="http://websvcs.qtracswebws", IsWrapped:=true)>  _
+    Public Class deleteMacroResponse
+        
+        Public Sub New()
+            MyBase.New
+        End Sub
+    End Class
+    
+    <System.Diagnostics.DebuggerStepThroughAttribute(),  _
+     System.CodeDom.Compiler.GeneratedCodeAttribute("System.ServiceModel", "4.0.0.0"),  _
+     System.ComponentModel.EditorBrowsableAttribute(System.ComponentModel.EditorBrowsableState.Advanced),  _
+     System.ServiceModel.MessageContractAttribute(WrapperName:="getMacroList", WrapperNamespace:="http://websvcs.qtracswebws", IsWrapped:=true)>  _
+    Public Class getMacroListRequest
+        
+        <System.ServiceModel.MessageBodyMemberAttribute([Namespace]:="http://websvcs.qtracswebws", Order:=0),  _
+         System.Xml.Serialization.XmlElementAttribute(Form:=System.Xml.Schema.XmlSchemaForm.Unqualified, IsNullable:=true)>  _
+        Public direction As String
+        
+        Public Sub New()
+            MyBase.New
+        End Sub
+        
+        Public Sub New(ByVal direction As String)
+            MyBase.New
+            Me.direction = direction
+        End Sub
+    End Class
+    
+    <System.Diagnostics.DebuggerStepThroughAttribute(),  _
+     System.CodeDom.Compiler.GeneratedCodeAttribute("System.ServiceModel", "4.0.0.0"),  _
+     System.ComponentModel.EditorBrowsableAttribute(System.ComponentModel.EditorBrowsableState.Advanced),  _
+     System.ServiceModel.MessageContractAttribute(WrapperName:="getMacroListResponse", WrapperNamespace:="http://websvcs.qtracswebws", IsWrapped:=true)>  _
+    Public Class getMacroListResponse
+        
+        <System.ServiceModel.MessageBodyMemberAttribute([Namespace]:="http://websvcs.qtracswebws", Order:=0),  _
+         System.Xml.Serialization.XmlArrayAttribute(Form:=System.Xml.Schema.XmlSchemaForm.Unqualified, IsNullable:=true),  _
+         System.Xml.Serialization.XmlArrayItemAttribute("item", Form:=System.Xml.Schema.XmlSchemaForm.Unqualified)>  _
+        Public getMacroListReturn() As MacroDefinition
+        
+        Public Sub New()
+            MyBase.New
+        End Sub
+        
+        Public Sub New(ByVal getMacroListReturn As MacroDefinition())
+            MyBase.New
+            Me.getMacroListReturn = getMacroListReturn
+        End Sub
+    End Class
+    
+    <System.Diagnostics.DebuggerStepThroughAttribute(),  _
+     System.CodeDom.Compiler.GeneratedCodeAttribute("System.ServiceModel", "4.0.0.0"),  _
+     System.ComponentModel.EditorBrowsableAttribute(System.ComponentModel.EditorBrowsableState.Advanced),  _
+     System.ServiceModel.MessageContractAttribute(WrapperName:="createDictionaryEntry", WrapperNamespace:="http://websvcs.qtracswebws", IsWrapped:=true)>  _
+    Public Class createDictionaryEntryRequest
+        
+        <System.ServiceModel.MessageBodyMemberAttribute([Namespace]:="http://websvcs.qtracswebws", Order:=0),  _
+         System.Xml.Serialization.XmlElementAttribute(Form:=System.Xml.Schema.XmlSchemaForm.Unqualified, IsNullable:=true)>  _
+        Public entry As DictionaryEntry
+        
+        Public Sub New()
+            MyBase.New
+        End Sub
+        
+        Public Sub New(ByVal entry As DictionaryEntry)
+            MyBase.New
+            Me.entry = entry
+        End Sub
+    End Class
+    
+    <System.Diagnostics.DebuggerStepThroughAttribute(),  _
+     System.CodeDom.Compiler.GeneratedCodeAttribute("System.ServiceModel", "4.0.0.0"),  _
+     System.ComponentModel.EditorBrowsableAttribute(System.ComponentModel.EditorBrowsableState.Advanced),  _
+     System.ServiceModel.MessageContractAttribute(WrapperName:="createDictionaryEntryResponse", WrapperNamespace:="http://websvcs.qtracswebws", IsWrapped:=true)>  _
+    Public Class createDictionaryEntryResponse
+        
+        Public Sub New()
+            MyBase.New
+        End Sub
+    End Class
+    
+    <System.Diagnostics.DebuggerStepThroughAttribute(),  _
+     System.CodeDom.Compiler.GeneratedCodeAttribute("System.ServiceModel", "4.0.0.0"),  _
+     System.ComponentModel.EditorBrowsableAttribute(System.ComponentModel.EditorBrowsableState.Advanced),  _
+     System.ServiceModel.MessageContractAttribute(WrapperName:="sendBinaryMessage", WrapperNamespace:="http://websvcs.qtracswebws", IsWrapped:=true)>  _
+    Public Class sendBinaryMessageRequest
+        
+        <System.ServiceModel.MessageBodyMemberAttribute([Namespace]:="http://websvcs.qtracswebws", Order:=0),  _
+         System.Xml.Serialization.XmlElementAttribute(Form:=System.Xml.Schema.XmlSchemaForm.Unqualified, IsNullable:=true)>  _
+        Public addressees As String
+        
+        <System.ServiceModel.MessageBodyMemberAttribute([Namespace]:="http://websvcs.qtracswebws", Order:=1),  _
+         System.Xml.Serialization.XmlElementAttribute(Form:=System.Xml.Schema.XmlSchemaForm.Unqualified)>  _
+        Public returnReceipt As Boolean
+        
+        <System.ServiceModel.MessageBodyMemberAttribute([Namespace]:="http://websvcs.qtracswebws", Order:=2),  _
+         System.Xml.Serialization.XmlElementAttribute(Form:=System.Xml.Schema.XmlSchemaForm.Unqualified)>  _
+        Public priority As Integer
+        
+        <System.ServiceModel.MessageBodyMemberAttribute([Namespace]:="http://websvcs.qtracswebws", Order:=3),  _
+         System.Xml.Serialization.XmlElementAttribute(Form:=System.Xml.Schema.XmlSchemaForm.Unqualified)>  _
+        Public virtualChannel As Integer
+        
+        <System.ServiceModel.MessageBodyMemberAttribute([Namespace]:="http://websvcs.qtracswebws", Order:=4),  _
+         System.Xml.Serialization.XmlElementAttribute(Form:=System.Xml.Schema.XmlSchemaForm.Unqualified, DataType:="base64Binary", IsNullable:=true)>  _
+        Public body() As Byte
+        
+        Public Sub New()
+            MyBase.New
+        End Sub
+        
+        Public Sub New(ByVal addressees As String, ByVal returnReceipt As Boolean, ByVal priority As Integer, ByVal virtualChannel As Integer, ByVal body As Byte())
+            MyBase.New
+            Me.addressees = addressees
+            Me.returnReceipt = returnReceipt
+            Me.priority = priority
+            Me.virtualChannel = virtualChannel
+            Me.body = body
+        End Sub
+    End Class
+    
+    <System.Diagnostics.DebuggerStepThroughAttribute(),  _
+     System.CodeDom.Compiler.GeneratedCodeAttribute("System.ServiceModel", "4.0.0.0"),  _
+     System.ComponentModel.EditorBrowsableAttribute(System.ComponentModel.EditorBrowsableState.Advanced),  _
+     System.ServiceModel.MessageContractAttribute(WrapperName:="sendBinaryMessageResponse", WrapperNamespace:="http://websvcs.qtracswebws", IsWrapped:=true)>  _
+    Public Class sendBinaryMessageResponse
+        
+        <System.ServiceModel.MessageBodyMemberAttribute([Namespace]:="http://websvcs.qtracswebws", Order:=0),  _
+         System.Xml.Serialization.XmlElementAttribute(Form:=System.Xml.Schema.XmlSchemaForm.Unqualified)>  _
+        Public sendBinaryMessageReturn As Integer
+        
+        Public Sub New()
+            MyBase.New
+        End Sub
+        
+        Public Sub New(ByVal sendBinaryMessageReturn As Integer)
+            MyBase.New
+            Me.sendBinaryMessageReturn = sendBinaryMessageReturn
+        End Sub
+    End Class
+    
+    <System.Diagnostics.DebuggerStepThroughAttribute(),  _
+     System.CodeDom.Compiler.GeneratedCodeAttribute("System.ServiceModel", "4.0.0.0"),  _
+     System.ComponentModel.EditorBrowsableAttribute(System.ComponentModel.EditorBrowsableState.Advanced),  _
+     System.ServiceModel.MessageContractAttribute(WrapperName:="deleteDictionaryEntry", WrapperNamespace:="http://websvcs.qtracswebws", IsWrapped:=true)>  _
+    Public Class deleteDictionaryEntryRequest
+        
+        <System.ServiceModel.MessageBodyMemberAttribute([Namespace]:="http://websvcs.qtracswebws", Order:=0),  _
+         System.Xml.Serialization.XmlElementAttribute(Form:=System.Xml.Schema.XmlSchemaForm.Unqualified, IsNullable:=true)>  _
+        Public xmlTag As String
+        
+        Public Sub New()
+            MyBase.New
+        End Sub
+        
+        Public Sub New(ByVal xmlTag As String)
+            MyBase.New
+            Me.xmlTag = xmlTag
+        End Sub
+    End Class
+    
+    <System.Diagnostics.DebuggerStepThroughAttribute(),  _
+     System.CodeDom.Compiler.GeneratedCodeAttribute("System.ServiceModel", "4.0.0.0"),  _
+     System.ComponentModel.EditorBrowsableAttribute(System.ComponentModel.EditorBrowsableState.Advanced),  _
+     System.ServiceModel.MessageContractAttribute(WrapperName:="deleteDictionaryEntryResponse", WrapperNamespace:="http://websvcs.qtracswebws", IsWrapped:=true)>  _
+    Public Class deleteDictionaryEntryResponse
+        
+        Public Sub New()
+            MyBase.New
+        End Sub
+    End Class
+    
+    <System.Diagnostics.DebuggerStepThroughAttribute(),  _
+     System.CodeDom.Compiler.GeneratedCodeAttribute("System.ServiceModel", "4.0.0.0"),  _
+     System.ComponentModel.EditorBrowsableAttribute(System.ComponentModel.EditorBrowsableState.Advanced),  _
+     System.ServiceModel.MessageContractAttribute(WrapperName:="getMacro", WrapperNamespace:="http://websvcs.qtracswebws", IsWrapped:=true)>  _
+    Public Class getMacroRequest
+        
+        <System.ServiceModel.MessageBodyMemberAttribute([Namespace]:="http://websvcs.qtracswebws", Order:=0),  _
+         System.Xml.Serialization.XmlElementAttribute(Form:=System.Xml.Schema.XmlSchemaForm.Unqualified, IsNullable:=true)>  _
+        Public direction As String
+        
+        <System.ServiceModel.MessageBodyMemberAttribute([Namespace]:="http://websvcs.qtracswebws", Order:=1),  _
+         System.Xml.Serialization.XmlElementAttribute(Form:=System.Xml.Schema.XmlSchemaForm.Unqualified)>  _
+        Public number As Integer
+        
+        Public Sub New()
+            MyBase.New
+        End Sub
+        
+        Public Sub New(ByVal direction As String, ByVal number As Integer)
+            MyBase.New
+            Me.direction = direction
+            Me.number = number
+        End Sub
+    End Class
+    
+    <System.Diagnostics.DebuggerStepThroughAttribute(),  _
+     System.CodeDom.Compiler.GeneratedCodeAttribute("System.ServiceModel", "4.0.0.0"),  _
+     System.ComponentModel.EditorBrowsableAttribute(System.ComponentModel.EditorBrowsableState.Advanced),  _
+     System.ServiceModel.MessageContractAttribute(WrapperName:="getMacroResponse", WrapperNamespace:="http://websvcs.qtracswebws", IsWrapped:=true)>  _
+    Public Class getMacroResponse
+        
+        <System.ServiceModel.MessageBodyMemberAttribute([Namespace]:="http://websvcs.qtracswebws", Order:=0),  _
+         System.Xml.Serialization.XmlElementAttribute(Form:=System.Xml.Schema.XmlSchemaForm.Unqualified, IsNullable:=true)>  _
+        Public getMacroReturn As MacroDefinition
+        
+        Public Sub New()
+            MyBase.New
+        End Sub
+        
+        Public Sub New(ByVal getMacroReturn As MacroDefinition)
+            MyBase.New
+            Me.getMacroReturn = getMacroReturn
+        End Sub
+    End Class
+    
+    <System.Diagnostics.DebuggerStepThroughAttribute(),  _
+     System.CodeDom.Compiler.GeneratedCodeAttribute("System.ServiceModel", "4.0.0.0"),  _
+     System.ComponentModel.EditorBrowsableAttribute(System.ComponentModel.EditorBrowsableState.Advanced),  _
+     System.ServiceModel.MessageContractAttribute(WrapperName:="ccReturnMessage", WrapperNamespace:="http://websvcs.qtracswebws", IsWrapped:=true)>  _
+    Public Class ccReturnMessageRequest
+        
+        <System.ServiceModel.MessageBodyMemberAttribute([Namespace]:="http://websvcs.qtracswebws", Order:=0),  _
+         System.Xml.Serialization.XmlElementAttribute(Form:=System.Xml.Schema.XmlSchemaForm.Unqualified)>  _
+        Public inGMH As Integer
+        
+        <System.ServiceModel.MessageBodyMemberAttribute([Namespace]:="http://websvcs.qtracswebws", Order:=1),  _
+         System.Xml.Serialization.XmlElementAttribute(Form:=System.Xml.Schema.XmlSchemaForm.Unqualified, IsNullable:=true)>  _
+        Public ccName As String
+        
+        Public Sub New()
+            MyBase.New
+        End Sub
+        
+        Public Sub New(ByVal inGMH As Integer, ByVal ccName As String)
+            MyBase.New
+            Me.inGMH = inGMH
+            Me.ccName = ccName
+        End Sub
+    End Class
+    
+    <System.Diagnostics.DebuggerStepThroughAttribute(),  _
+     System.CodeDom.Compiler.GeneratedCodeAttribute("System.ServiceModel", "4.0.0.0"),  _
+     System.ComponentModel.EditorBrowsableAttribute(System.ComponentModel.EditorBrowsableState.Advanced),  _
+     System.ServiceModel.MessageContractAttribute(WrapperName:="ccReturnMessageResponse", WrapperNamespace:="http://websvcs.qtracswebws", IsWrapped:=true)>  _
+    Public Class ccReturnMessageResponse
+        
+        Public Sub New()
+            MyBase.New
+        End Sub
+    End Class
+    
+    <System.Diagnostics.DebuggerStepThroughAttribute(),  _
+     System.CodeDom.Compiler.GeneratedCodeAttribute("System.ServiceModel", "4.0.0.0"),  _
+     System.ComponentModel.EditorBrowsableAttribute(System.ComponentModel.EditorBrowsableState.Advanced),  _
+     System.ServiceModel.MessageContractAttribute(WrapperName:="getDictionaryEntry", WrapperNamespace:="http://websvcs.qtracswebws", IsWrapped:=true)>  _
+    Public Class getDictionaryEntryRequest
+        
+        <System.ServiceModel.MessageBodyMemberAttribute([Namespace]:="http://websvcs.qtracswebws", Order:=0),  _
+         System.Xml.Serialization.XmlElementAttribute(Form:=System.Xml.Schema.XmlSchemaForm.Unqualified, IsNullable:=true)>  _
+        Public xmlTag As String
+        
+        Public Sub New()
+            MyBase.New
+        End Sub
+        
+        Public Sub New(ByVal xmlTag As String)
+            MyBase.New
+            Me.xmlTag = xmlTag
+        End Sub
+    End Class
+    
+    <System.Diagnostics.DebuggerStepThroughAttribute(),  _
+     System.CodeDom.Compiler.GeneratedCodeAttribute("System.ServiceModel", "4.0.0.0"),  _
+     System.ComponentModel.EditorBrowsableAttribute(System.ComponentModel.EditorBrowsableState.Advanced),  _
+     System.ServiceModel.MessageContractAttribute(WrapperName:="getDictionaryEntryResponse", WrapperNamespace:="http://websvcs.qtracswebws", IsWrapped:=true)>  _
+    Public Class getDictionaryEntryResponse
+        
+        <System.ServiceModel.MessageBodyMemberAttribute([Namespace]:="http://websvcs.qtracswebws", Order:=0),  _
+         System.Xml.Serialization.XmlElementAttribute(Form:=System.Xml.Schema.XmlSchemaForm.Unqualified, IsNullable:=true)>  _
+        Public getDictionaryEntryReturn As DictionaryEntry
+        
+        Public Sub New()
+            MyBase.New
+        End Sub
+        
+        Public Sub New(ByVal getDictionaryEntryReturn As DictionaryEntry)
+            MyBase.New
+            Me.getDictionaryEntryReturn = getDictionaryEntryReturn
+        End Sub
+    End Class
+    
+    <System.Diagnostics.DebuggerStepThroughAttribute(),  _
+     System.CodeDom.Compiler.GeneratedCodeAttribute("System.ServiceModel", "4.0.0.0"),  _
+     System.ComponentModel.EditorBrowsableAttribute(System.ComponentModel.EditorBrowsableState.Advanced),  _
+     System.ServiceModel.MessageContractAttribute(WrapperName:="markMessageSeen", WrapperNamespace:="http://websvcs.qtracswebws", IsWrapped:=true)>  _
+    Public Class markMessageSeenRequest
+        
+        <System.ServiceModel.MessageBodyMemberAttribute([Namespace]:="http://websvcs.qtracswebws", Order:=0),  _
+         System.Xml.Serialization.XmlElementAttribute(Form:=System.Xml.Schema.XmlSchemaForm.Unqualified)>  _
+        Public inGMH As Integer
+        
+        <System.ServiceModel.MessageBodyMemberAttribute([Namespace]:="http://websvcs.qtracswebws", Order:=1),  _
+         System.Xml.Serialization.XmlElementAttribute(Form:=System.Xml.Schema.XmlSchemaForm.Unqualified, IsNullable:=true)>  _
+        Public markAllSeen As String
+        
+        <System.ServiceModel.MessageBodyMemberAttribute([Namespace]:="http://websvcs.qtracswebws", Order:=2),  _
+         System.Xml.Serialization.XmlElementAttribute(Form:=System.Xml.Schema.XmlSchemaForm.Unqualified, IsNullable:=true)>  _
+        Public userOrCvg As String
+        
+        Public Sub New()
+            MyBase.New
+        End Sub
+        
+        Public Sub New(ByVal inGMH As Integer, ByVal markAllSeen As String, ByVal userOrCvg As String)
+            MyBase.New
+            Me.inGMH = inGMH
+            Me.markAllSeen = markAllSeen
+            Me.userOrCvg = userOrCvg
+        End Sub
+    End Class
+    
+    <System.Diagnostics.DebuggerStepThroughAttribute(),  _
+     System.CodeDom.Compiler.GeneratedCodeAttribute("System.ServiceModel", "4.0.0.0"),  _
+     System.ComponentModel.EditorBrowsableAttribute(System.ComponentModel.EditorBrowsableState.Advanced),  _
+     System.ServiceModel.MessageContractAttribute(WrapperName:="markMessageSeenResponse", WrapperNamespace:="http://websvcs.qtracswebws", IsWrapped:=true)>  _
+    Public Class markMessageSeenResponse
+        
+        <System.ServiceModel.MessageBodyMemberAttribute([Namespace]:="http://websvcs.qtracswebws", Order:=0),  _
+         System.Xml.Serialization.XmlElementAttribute(Form:=System.Xml.Schema.XmlSchemaForm.Unqualified, IsNullable:=true)>  _
+        Public markMessageSeenReturn As String
+        
+        Public Sub New()
+            MyBase.New
+        End Sub
+        
+        Public Sub New(ByVal markMessageSeenReturn As String)
+            MyBase.New
+            Me.markMessageSeenReturn = markMessageSeenReturn
+        End Sub
+    End Class
+    
+    <System.Diagnostics.DebuggerStepThroughAttribute(),  _
+     System.CodeDom.Compiler.GeneratedCodeAttribute("System.ServiceModel", "4.0.0.0"),  _
+     System.ComponentModel.EditorBrowsableAttribute(System.ComponentModel.EditorBrowsableState.Advanced),  _
+     System.ServiceModel.MessageContractAttribute(WrapperName:="getMacroEx", WrapperNamespace:="http://websvcs.qtracswebws", IsWrapped:=true)>  _
+    Public Class getMacroExRequest
+        
+        <System.ServiceModel.MessageBodyMemberAttribute([Namespace]:="http://websvcs.qtracswebws", Order:=0),  _
+         System.Xml.Serialization.XmlElementAttribute(Form:=System.Xml.Schema.XmlSchemaForm.Unqualified, IsNullable:=true)>  _
+        Public direction As String
+        
+        <System.ServiceModel.MessageBodyMemberAttribute([Namespace]:="http://websvcs.qtracswebws", Order:=1),  _
+         System.Xml.Serialization.XmlElementAttribute(Form:=System.Xml.Schema.XmlSchemaForm.Unqualified)>  _
+        Public number As Integer
+        
+        Public Sub New()
+            MyBase.New
+        End Sub
+        
+        Public Sub New(ByVal direction As String, ByVal number As Integer)
+            MyBase.New
+            Me.direction = direction
+            Me.number = number
+        End Sub
+    End Class
+    
+    <System.Diagnostics.DebuggerStepThroughAttribute(),  _
+     System.CodeDom.Compiler.GeneratedCodeAttribute("System.ServiceModel", "4.0.0.0"),  _
+     System.ComponentModel.EditorBrowsableAttribute(System.ComponentModel.EditorBrowsableState.Advanced),  _
+     System.ServiceModel.MessageContractAttribute(WrapperName:="getMacroExResponse", WrapperNamespace:="http://websvcs.qtracswebws", IsWrapped:=true)>  _
+    Public Class getMacroExResponse
+        
+        <System.ServiceModel.MessageBodyMemberAttribute([Namespace]:="http://websvcs.qtracswebws", Order:=0),  _
+         System.Xml.Serialization.XmlElementAttribute(Form:=System.Xml.Schema.XmlSchemaForm.Unqualified, IsNullable:=true)>  _
+        Public getMacroExReturn As MacroDefinitionEx
+        
+        Public Sub New()
+            MyBase.New
+        End Sub
+        
+        Public Sub New(ByVal getMacroExReturn As MacroDefinitionEx)
+            MyBase.New
+            Me.getMacroExReturn = getMacroExReturn
+        End Sub
+    End Class
+    
+    <System.Diagnostics.DebuggerStepThroughAttribute(),  _
+     System.CodeDom.Compiler.GeneratedCodeAttribute("System.ServiceModel", "4.0.0.0"),  _
+     System.ComponentModel.EditorBrowsableAttribute(System.ComponentModel.EditorBrowsableState.Advanced),  _
+     System.ServiceModel.MessageContractAttribute(WrapperName:="sendTextMessageResponse", WrapperNamespace:="http://websvcs.qtracswebws", IsWrapped:=true)>  _
+    Public Class sendTextMessageResponse
+        
+        <System.ServiceModel.MessageBodyMemberAttribute([Namespace]:="http://websvcs.qtracswebws", Order:=0),  _
+         System.Xml.Serialization.XmlElementAttribute(Form:=System.Xml.Schema.XmlSchemaForm.Unqualified)>  _
+        Public sendTextMessageReturn As Integer
+        
+        Public Sub New()
+            MyBase.New
+        End Sub
+        
+        Public Sub New(ByVal sendTextMessageReturn As Integer)
+            MyBase.New
+            Me.sendTextMessageReturn = sendTextMessageReturn
+        End Sub
+    End Class
+    
+    ''' <summary>
     ''' Client proxy for the web service. Each operation appears twice. One member takes and returns
     ''' the request and response message objects and implements the service contract. The other is a
     ''' convenience overload that builds the request from plain arguments and returns only the
