@@ -120,7 +120,7 @@ Public Class Configuration
     Private Function Save() As Boolean
         Save = True
         Try
-            With (m_Configuration)
+            With m_Configuration
                 ' Saving marks the connector as configured, which clears the not-configured notice
                 ' in Update_Change_State.
                 .Configured = True

@@ -118,7 +118,7 @@ Public Class Connector
             If m_Configuration.Last_Run_Date.ToString = "0" OrElse m_Configuration.Last_Run_Date.ToString = "" Then
                 Last_Run_Date = Nothing
             Else
-                Last_Run_Date = m_Execution_Command.Last_Run_Date
+                Last_Run_Date = m_Execution_Command.This_Run_Date
             End If
 
             ' Call_Service gates all service calls and file output.
@@ -137,7 +137,7 @@ Public Class Connector
                     m_Configuration.Last_Run_Date = m_Execution_Command.This_Run_Date
                     Settings.Save(m_Configuration, "")
                     Log_Message_Robust("Execute", "Run Date Set.", belneDor_Core.Data.Logging.Log_Entry_Type.Debug, "This_Run_Date :: " & m_Execution_Command.This_Run_Date.ToString)
-                    Log_Message_Robust(" Execute", " Loaded Data Using Web Service.", belneDor_Core.Data.Logging.Log_Entry_Type.Debug, " String Length Returned::  " & XML_Driver_Export_Clock.Length())
+                    Log_Message_Robust(" Execute", " Loaded Data Using Web Service.", belneDor_Core.Data.Logging.Log_Entry_Type.Debug, " String Length Returned::  " & Len(XML_Driver_Export_Clock))
                 Else
                     XML_Driver_Export_Clock = Nothing
                     XML_Driver_Export_Log = Nothing
