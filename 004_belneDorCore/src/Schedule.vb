@@ -266,11 +266,14 @@ Public Class Schedule
     Private Sub Populate_Editor(ByRef dr As DataRow)
         Dim sData As String
 
+        ' The tab is shown first, as in New_Trigger: showing it loads the first listed entry,
+        ' which this entry then replaces.
+        Tabs.SelectedIndex = 1
         m_dr_Current = dr
         With dr
             ' The type is selected first so that Trigger_Type_Code below reflects this row's type.
             ' Selecting it also shows the matching picker.
-            Trigger_Type.SelectedValue = CType(.Item("Trigger_Type"), Queue.Trigger_Types)
+            Trigger_Type.SelectedValue = CByte(.Item("Trigger_Type"))
             sData = .Item("Trigger_Data").ToString()
             Select Case Trigger_Type_Code
                 Case Queue.Trigger_Types.Periodic_Minutes, _
@@ -287,11 +290,12 @@ Public Class Schedule
                     Monthly_Days.Data = sData
             End Select
         End With
-
-        Tabs.SelectedIndex = 1
     End Sub
 
     Private Sub New_Trigger()
+        ' The tab is shown first: showing it loads a listed entry into the editor, which the lines
+        ' below then clear, so Save adds a new entry.
+        Tabs.SelectedIndex = 1
         m_dr_Current = Nothing
         Trigger_Type.SelectedIndex = 0
         ' Set here because SelectedIndex may already be 0, and then no SelectedIndexChanged event
@@ -301,7 +305,6 @@ Public Class Schedule
         Daily_Times.Clear()
         Weekly_Days.Clear()
         Monthly_Days.Clear()
-        Tabs.SelectedIndex = 1
     End Sub
 
     Private Sub Save()
