@@ -57,6 +57,9 @@ Public Class Configuration
     ''' values back into the row on OK.
     ''' </summary>
     Private Sub Edit_Email_Item(ByVal Row As DataGridViewRow)
+        ' The double-click has put the cell into edit mode; ending it first keeps the values
+        ' written below from being overwritten by the edit.
+        dgv_Items.EndEdit()
         With Email_Item_Editor
             .To_Address = Row.Cells("To").Value.ToString
             .CC_Address = Row.Cells("CC").Value.ToString
