@@ -87,16 +87,6 @@ Public Class Configuration
         ' This event fires as soon as a cell is first edited, before the value is committed.
         AddHandler dgv_Portlet_Details.CurrentCellDirtyStateChanged, AddressOf Configuration_Changed
     End Sub
-    Private Function Browse_For_Folder(ByVal orig_Path As String) As String
-        With Folder_Browser_Dialog
-            .SelectedPath = orig_Path
-            If .ShowDialog = DialogResult.OK Then
-                Browse_For_Folder = .SelectedPath
-            Else
-                Browse_For_Folder = orig_Path
-            End If
-        End With
-    End Function
     Private Function Browse_For_File(ByVal orig_Path As String) As String
         With New OpenFileDialog
             .InitialDirectory = orig_Path
@@ -104,7 +94,7 @@ Public Class Configuration
                 Browse_For_File = .FileName
             Else
                 ' Cancelling returns an empty string, so cancelling a double-click browse clears
-                ' the cell. Browse_For_Folder keeps the original path instead.
+                ' the cell.
                 Browse_For_File = ""
             End If
         End With
