@@ -223,7 +223,7 @@ Public Class Monthly_Day_And_Time_Picker
             End If
         Next
 
-        Me.At_Time(False) = ""
+        Me.At_Time(False) = "12:00 AM"
     End Sub
 #End Region
 #Region "Events"

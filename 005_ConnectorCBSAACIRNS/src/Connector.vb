@@ -710,8 +710,8 @@ Partial Public Class Connector
 
                     Case "RFF"
                         'Assign Split_Array data to Parsed_ACI_RNS_D96A_Structure
-                        Parsed_ACI_RNS_D96A_Structure_Body(Parsed_ACI_RNS_D96A_Structure_Body.Length - 1).RFF_Reference_Number = Split(Split_Array(1).ToString(), ":")(0).ToString()
-                        Parsed_ACI_RNS_D96A_Structure_Body(Parsed_ACI_RNS_D96A_Structure_Body.Length - 1).RFF_Reference_Qualifier = Split(Split_Array(1).ToString(), ":").Last.ToString()
+                        Parsed_ACI_RNS_D96A_Structure_Body(Parsed_ACI_RNS_D96A_Structure_Body.Length - 1).RFF_Reference_Number = Split(Split_Array(1).ToString(), ":").Last.ToString()
+                        Parsed_ACI_RNS_D96A_Structure_Body(Parsed_ACI_RNS_D96A_Structure_Body.Length - 1).RFF_Reference_Qualifier = Split(Split_Array(1).ToString(), ":")(0).ToString()
 
                     Case "UNT"
                         'Assign Split_Array data to Parsed_ACI_RNS_D96A_Structure

@@ -472,6 +472,8 @@ Public Class Connector
             ReDim Preserve Tax_Lines(-1)
 
             For c = 1 To TL_Line.Count - 1
+                TX_H = New QUASAREL_Head
+                TX_T = New QUASAREL_Tail
                 ReDim Preserve Lines_Remain(Lines_Remain.Length)
 
                 Lines_Remain = Split(TL_Line(c), vbCrLf)
@@ -672,9 +674,7 @@ Public Class Connector
 
                 End If
 
-                ' TX_H and TX_T are not reset between transactions, so a value missing from a
-                ' later transaction keeps the one from an earlier transaction. The file header and
-                ' trailer values are repeated in every QUASAREL_Record.
+                ' The file header and trailer values are repeated in every QUASAREL_Record.
                 arrData(0) = arrData(0) & Convert_TA_Head_Set_To_XML(QUASAREL_H, TX_H, TX_T, QUASAREL_T)
 
                 For i = 0 To TL_Lines.Count - 1

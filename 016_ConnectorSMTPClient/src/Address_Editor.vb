@@ -36,24 +36,22 @@ Public Class Address_Editor
     'initial fill of dgv
     Private Sub Fill_DGV()
 
-        ' Bound first so the grid has Columns(0) before its header is set below.
-        dgv_Addresses.DataSource = dt
-
         Dim sAddresses
+        Dim sHeader As String = Nothing
 
         ' Checks run in order, so when several are set the last wins: CC over BCC over To. A
         ' one-character value counts as unset.
         If Len(To_Address) > 1 Then
             sAddresses = To_Address
-            dgv_Addresses.Columns(0).HeaderText = "To Address(es)"
+            sHeader = "To Address(es)"
         End If
         If Len(BCC_Address) > 1 Then
             sAddresses = BCC_Address
-            dgv_Addresses.Columns(0).HeaderText = "BCC Address(es)"
+            sHeader = "BCC Address(es)"
         End If
         If Len(CC_Address) > 1 Then
             sAddresses = CC_Address
-            dgv_Addresses.Columns(0).HeaderText = "CC Address(es)"
+            sHeader = "CC Address(es)"
         End If
 
 
@@ -65,6 +63,10 @@ Public Class Address_Editor
 
         Next
 
+        ' Bound after the rows are added, as Mono's grid does not show rows added after binding;
+        ' the grid then has Columns(0) for the header.
+        dgv_Addresses.DataSource = dt
+        If sHeader IsNot Nothing Then dgv_Addresses.Columns(0).HeaderText = sHeader
 
     End Sub
 

@@ -458,59 +458,6 @@ Public Class Connector
         ' Replaces the credentials set in SMTP_Upload with the same row values.
         smtp.Credentials = New NetworkCredential(uid, pwd)
 
-        'Get Email Message details.
-        Dim subj As String = dr("Subject").ToString
-        ' Placeholders are replaced case-sensitively. Now is read separately for subject and body,
-        ' so the two stamps can differ by milliseconds.
-        subj = subj.Replace("{System Time}", Format(Now, "yyyyMMdd HH.mm.ss.fff").ToString)
-        subj = subj.Replace("{Job Name}", dr("This_Item_Name").ToString)
-        Dim body As String = dr("Email Body").ToString
-        body = body.Replace("{System Time}", Format(Now, "yyyyMMdd HH.mm.ss.fff").ToString)
-        body = body.Replace("{Job Name}", dr("This_Item_Name").ToString)
-
-        'Message Setup.
-        Dim msg As New MailMessage
-        With msg
-
-            ' EXPANDED IMPLEMENTATION WITH MULTIPLE DELIMITER ALLOWANCES.
-            .From = New MailAddress(dr("From").ToString)
-            ' Only ";" separates addresses; empty pieces, as from a trailing ";", are skipped.
-            For Each tos As String In Split(dr("To").ToString, ";")
-                If Not tos = "" Then
-                    .To.Add(tos)
-                Else
-
-                End If
-            Next
-            If Not dr("BCC").ToString = "" Then
-                For Each bccs As String In Split(dr("BCC").ToString, ";")
-                    If Not bccs = "" Then
-                        .Bcc.Add(bccs)
-                    Else
-
-                    End If
-                Next
-            Else
-
-            End If
-            If Not dr("CC").ToString = "" Then
-                For Each ccs As String In Split(dr("CC").ToString, ";")
-                    If Not ccs = "" Then
-                        .CC.Add(ccs)
-                    Else
-
-                    End If
-                Next
-            Else
-
-            End If
-            ' Sender is always the same address as From.
-            .Sender = New MailAddress(dr("From").ToString)
-            .Subject = subj
-            .Body = body
-
-        End With
-
         ' Every file is sent before any is moved. An exception on one send skips the remaining
         ' sends and the archive loop, so no file leaves the folder and files already sent go out
         ' again on the next due run. The error is logged.
@@ -525,6 +472,59 @@ Public Class Connector
                 For Each source_file As String In files_in_Folder
 
                     override_send = False
+
+                    'Get Email Message details.
+                    Dim subj As String = dr("Subject").ToString
+                    ' Placeholders are replaced case-sensitively. Now is read separately for subject and body,
+                    ' so the two stamps can differ by milliseconds.
+                    subj = subj.Replace("{System Time}", Format(Now, "yyyyMMdd HH.mm.ss.fff").ToString)
+                    subj = subj.Replace("{Job Name}", dr("This_Item_Name").ToString)
+                    Dim body As String = dr("Email Body").ToString
+                    body = body.Replace("{System Time}", Format(Now, "yyyyMMdd HH.mm.ss.fff").ToString)
+                    body = body.Replace("{Job Name}", dr("This_Item_Name").ToString)
+
+                    'Message Setup.
+                    Dim msg As New MailMessage
+                    With msg
+
+                        ' EXPANDED IMPLEMENTATION WITH MULTIPLE DELIMITER ALLOWANCES.
+                        .From = New MailAddress(dr("From").ToString)
+                        ' Only ";" separates addresses; empty pieces, as from a trailing ";", are skipped.
+                        For Each tos As String In Split(dr("To").ToString, ";")
+                            If Not tos = "" Then
+                                .To.Add(tos)
+                            Else
+
+                            End If
+                        Next
+                        If Not dr("BCC").ToString = "" Then
+                            For Each bccs As String In Split(dr("BCC").ToString, ";")
+                                If Not bccs = "" Then
+                                    .Bcc.Add(bccs)
+                                Else
+
+                                End If
+                            Next
+                        Else
+
+                        End If
+                        If Not dr("CC").ToString = "" Then
+                            For Each ccs As String In Split(dr("CC").ToString, ";")
+                                If Not ccs = "" Then
+                                    .CC.Add(ccs)
+                                Else
+
+                                End If
+                            Next
+                        Else
+
+                        End If
+                        ' Sender is always the same address as From.
+                        .Sender = New MailAddress(dr("From").ToString)
+                        .Subject = subj
+                        .Body = body
+
+                    End With
 
                     'Per file we need to rebuild the message and send it. 
                     file_name = Path.GetFileName(source_file)
@@ -632,12 +632,12 @@ Public Class Connector
                     End If
 
                     smtp.Send(msg)
+                    ' Disposing each message before the archive loop releases the attachment file
+                    ' it holds, so the File.Move or File.Delete below does not hit an open handle.
+                    msg.Dispose()
 
                 Next
 
-                ' Disposing the message before the archive loop releases the attachment file it
-                ' still holds, so the File.Move or File.Delete below does not hit an open handle.
-                msg.Dispose()
                 smtp.Dispose()
 
                 'Move or Delete Files from Source.

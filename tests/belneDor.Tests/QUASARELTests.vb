@@ -17,7 +17,9 @@ Public Class QUASARELTests
         Directory.CreateDirectory(Dest)
         Dim Lines As New List(Of String) From {"FH,1,SEQ001,20261215,TRX"}
         For Each Tx As String In {"A", "B"}
-            Lines.AddRange({Record("TA", 40, Tx & "ta"), Record("TL", 20, Tx & "tl"), Record("TX", 15, Tx & "tx"), "TI,1,2,3,UNIT,U" & Tx, Record("LL", 14, Tx & "ll"), Record("TT", 9, Tx & "tt"), Record("MI", 6, Tx & "mi")})
+            Lines.AddRange({Record("TA", 40, Tx & "ta"), Record("TL", 20, Tx & "tl"), Record("TX", 15, Tx & "tx"), Record("LL", 14, Tx & "ll"), Record("TT", 9, Tx & "tt")})
+            ' The second transaction has no TI or MI record: its head keeps those values empty.
+            If Tx = "A" Then Lines.AddRange({"TI,1,2,3,UNIT,UA", Record("MI", 6, "Ami")})
         Next
         Lines.Add("FT,1,2,2,16,+,1000")
         File.WriteAllText(Path.Combine(Source, "batch.dat"), String.Join(vbLf, Lines) & vbLf)
@@ -35,7 +37,10 @@ Public Class QUASARELTests
         Assert.Equal(2, Count_Of(Path.Combine(Dest, "Head_batch.dat.xml"), "<QUASAREL_Record>"))
         Assert.Equal(2, Count_Of(Path.Combine(Dest, "TX_Lines_batch.dat.xml"), "<QUASAREL_TL_Record>"))
         Assert.Equal(2, Count_Of(Path.Combine(Dest, "TX_Tax_batch.dat.xml"), "<QUASAREL_TX_Record>"))
-        Assert.Contains("<Transaction_ID>Bta3</Transaction_ID>", File.ReadAllText(Path.Combine(Dest, "Head_batch.dat.xml")))
+        Dim Head As String = File.ReadAllText(Path.Combine(Dest, "Head_batch.dat.xml"))
+        Assert.Contains("<Transaction_ID>Bta3</Transaction_ID>", Head)
+        Assert.Equal({"UA", ""}, Head.Split({"<Unit>"}, StringSplitOptions.None).Skip(1).Select(Function(x) x.Split("<"c)(0)))
+        Assert.Equal({"Ami4", ""}, Head.Split({"<Carrier_Name>"}, StringSplitOptions.None).Skip(1).Select(Function(x) x.Split("<"c)(0)))
         Assert.True(File.Exists(Path.Combine(Source, "Converted", "batch.dat")))
         Assert.True(File.Exists(Path.Combine(Source, "notes.txt")))
         Assert.Contains(Connector.View_Log().Rows.Cast(Of DataRow), Function(r) r("Message").ToString = "File not a .dat or .csv format file" AndAlso r("Additional_Data").ToString = "notes.txt")

@@ -43,4 +43,13 @@ Public Class QueueTests
         Assert.Empty(Queue.Run_Connectors(Now_Date, Queue_With(Queue.Trigger_Types.Monthly, "1|16~10:00 AM", Last)))
     End Sub
 
+    <Fact>
+    Public Sub Monthly_Picker_Keeps_The_Time_Set_After_Clear()
+        Dim Picker As New belneDor_Core.Monthly_Day_And_Time_Picker
+        Picker.Clear()
+        CType(Picker.Controls.Find("Day_15", True)(0), Windows.Forms.CheckBox).Checked = True
+        CType(Picker.Controls.Find("At_Time", True)(0), Windows.Forms.DateTimePicker).Value = Today.AddHours(6)
+        Assert.Equal("15~06:00 AM", Picker.Data)
+    End Sub
+
 End Class

@@ -33,20 +33,27 @@ Public Class SMTPClientTests
         File.WriteAllText(Path.Combine(Folder, "out", "data.csv"), "a,b")
         File.WriteAllText(Path.Combine(Folder, "out", "page.htm"), "<p>Page</p>")
         File.WriteAllText(Path.Combine(Folder, "out", "override.txt"), "<iT-SUITE-SMTP_CONFIG><To>boss@localhost</To><CC></CC><BCC></BCC><Subject>Override for {Job Name}</Subject></iT-SUITE-SMTP_CONFIG>Override text")
+        File.WriteAllText(Path.Combine(Folder, "out", "override_cc.txt"), "<iT-SUITE-SMTP_CONFIG><To></To><CC>boss2@localhost</CC><BCC></BCC><Subject>CC for {Job Name}</Subject></iT-SUITE-SMTP_CONFIG>CC text")
 
         Run_Job(Folder, "2525")
 
-        Assert.True(Wait_For(Function() EmailReaderTests.Mails_In_Mailbox() = 3 AndAlso Directory.GetFiles(Path.Combine(Folder, "archive")).Length = 3))
+        Assert.True(Wait_For(Function() EmailReaderTests.Mails_In_Mailbox() = 4 AndAlso Directory.GetFiles(Path.Combine(Folder, "archive")).Length = 4))
         Assert.Empty(Directory.GetFiles(Path.Combine(Folder, "out")))
         Dim Mails As List(Of MimeKit.MimeMessage) = Directory.GetFiles("/tmp/belneDor_mail/belnedor/new").Select(Function(f) MimeKit.MimeMessage.Load(f)).ToList
         Dim Csv As MimeKit.MimeMessage = Mails.Single(Function(m) m.Attachments.Any())
         Assert.Equal("data.csv", Csv.Attachments.Single.ContentDisposition.FileName)
         Assert.StartsWith("Daily at ", Csv.Subject)
         Assert.Equal("Files of Daily", Csv.TextBody.Trim)
+        Dim Override As MimeKit.MimeMessage = Mails.Single(Function(m) m.Subject = "Override for Daily")
         Dim Htm As MimeKit.MimeMessage = Mails.Single(Function(m) m.HtmlBody IsNot Nothing)
         Assert.Contains("<p>Page</p>", Htm.HtmlBody)
-        Dim Override As MimeKit.MimeMessage = Mails.Single(Function(m) m.Subject = "Override for Daily")
+        ' Each file goes out with the row's own To, CC and Subject unless it is an override itself,
+        ' whatever the order: the two overrides change different fields.
+        Assert.All(Mails.Where(Function(m) m IsNot Override), Sub(m) Assert.Equal("belnedor@localhost", m.To.Mailboxes.Single.Address))
+        Assert.StartsWith("Daily at ", Htm.Subject)
+        Assert.Equal("boss2@localhost", Mails.Single(Function(m) m.Subject = "CC for Daily").Cc.Mailboxes.Single.Address)
         Assert.Equal("boss@localhost", Override.To.Mailboxes.Single.Address)
+        Assert.Empty(Override.Cc)
         Assert.Equal("Override text", Override.TextBody.Trim)
     End Sub
 

@@ -19,6 +19,10 @@ Public Class SchedulerServiceTests
         Dim ds As DataSet = Queue.Read_As_Data_Set()
         ds.Tables("Connector").Clear()
         ds.Tables("Trigger").Clear()
+        ' Two inactive connectors before it, the first with a trigger: their trigger rows are dropped.
+        Queue.Add_Table_Row_From_Connector(ds.Tables("Connector"), New Queue.Connector_Data("PSRunner", "PSRunner", "", "", True, False, Now.AddHours(-1), "OK", 0))
+        Queue.Add_Table_Row_From_Connector(ds.Tables("Connector"), New Queue.Connector_Data("FTPClient", "FTPClient", "", "", True, False, Now.AddHours(-1), "OK", 0))
+        Queue.Add_Table_Row_From_Trigger(ds.Tables("Trigger"), New Queue.Trigger_Data("PSRunner", "Every 5 Minutes", Queue.Trigger_Types.Periodic_Minutes, "5"))
         Queue.Add_Table_Row_From_Connector(ds.Tables("Connector"), New Queue.Connector_Data("ScriptRunner", "ScriptRunner", "", "", True, True, Now.AddHours(-1), "OK", 0))
         Queue.Add_Table_Row_From_Trigger(ds.Tables("Trigger"), New Queue.Trigger_Data("ScriptRunner", "Every 5 Minutes", Queue.Trigger_Types.Periodic_Minutes, "5"))
         Assert.Equal("", Queue.Save_From_Data_Set(ds))
@@ -26,7 +30,7 @@ Public Class SchedulerServiceTests
         Dim Service As New belneDor_Scheduler_Service.Scheduler_Service
         Service.Tick(Now)
 
-        Dim Row As DataRow = Queue.Read_As_Data_Set().Tables("Connector").Rows(0)
+        Dim Row As DataRow = Queue.Read_As_Data_Set().Tables("Connector").Rows(2)
         Assert.Equal("OK", Row("Last_Status_Message").ToString)
         Assert.True(File.Exists(Path.Combine(Folder, "mark.txt")))
         Assert.True(Now.Subtract(CDate(Row("Last_Run_Date"))).TotalMinutes < 1)

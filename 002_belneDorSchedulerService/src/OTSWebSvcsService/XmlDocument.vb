@@ -5,9 +5,11 @@ Imports System.ComponentModel
 Namespace OTSWebSvcsService
     ''' <summary>
     ''' XML serialization type for the service's fault detail. Its message element is unqualified
-    ''' within the given namespace.
+    ''' within the given namespace. Mono's WCF reads fault details with the data contract
+    ''' serializer only, so the data contract names the same element.
     ''' </summary>
     <System.CodeDom.Compiler.GeneratedCodeAttribute("System.Xml", "4.6.1064.2"),
+    System.Runtime.Serialization.DataContractAttribute(Name:="WSException", [Namespace]:="http://exception.sharedws"),
     System.SerializableAttribute(),
     System.Diagnostics.DebuggerStepThroughAttribute(),
     System.ComponentModel.DesignerCategoryAttribute("code"),

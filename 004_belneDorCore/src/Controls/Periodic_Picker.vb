@@ -47,6 +47,8 @@ Public Class Periodic_Picker
 
     Public Property Data() As Integer
         Get
+            ' Commits typed text first; Mono does not commit it when the focus moves on.
+            MyBase.ValidateEditText()
             Return MyBase.Value
         End Get
         Set(ByVal value As Integer)

@@ -87,6 +87,9 @@ Public NotInheritable Class Logging
 
 #Region " Public Methods "
 
+    ' One writer at a time: a thread reading a log that another is saving would start it afresh.
+    Private Shared ReadOnly Write_Lock As New Object
+
     Public Shared Function Write(ByVal Log_File As String, _
                                  ByVal Log_Data As DataTable, _
                                  ByVal Log_Entry As Log_Entry_Item) As Boolean
@@ -97,13 +100,15 @@ Public NotInheritable Class Logging
             ' Assume 'Data_Table' structure is already in place in passed Table
             ' Use Create_Log_Entry method to access structure.
 
-            If Log_File.Trim.Length > 0 Then
-                Create_Row(Log_Data, Log_Entry)
-                Save(Log_File, Log_Data)
-                rv = True
-            Else
-                rv = False
-            End If
+            SyncLock Write_Lock
+                If Log_File.Trim.Length > 0 Then
+                    Create_Row(Log_Data, Log_Entry)
+                    Save(Log_File, Log_Data)
+                    rv = True
+                Else
+                    rv = False
+                End If
+            End SyncLock
 
         Catch ex As Exception
             rv = False
@@ -119,13 +124,15 @@ Public NotInheritable Class Logging
         Dim rv As Boolean = True
         Try
 
-            If Log_File.Trim.Length > 0 Then
-                Dim dt As DataTable = Read(Log_File)
-                Create_Row(dt, Log_Entry)
-                rv = Save(Log_File, dt)
-            Else
-                rv = False
-            End If
+            SyncLock Write_Lock
+                If Log_File.Trim.Length > 0 Then
+                    Dim dt As DataTable = Read(Log_File)
+                    Create_Row(dt, Log_Entry)
+                    rv = Save(Log_File, dt)
+                Else
+                    rv = False
+                End If
+            End SyncLock
 
         Catch ex As Exception
             rv = False

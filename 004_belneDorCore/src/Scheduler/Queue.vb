@@ -602,10 +602,10 @@ Public Class Queue
                     End If
 
                     For Each tdr As DataRow In dt_Trigger.Rows
-                        If tdr("Connector_Key").ToString = Connector_Key Then
+                        If tdr.RowState <> DataRowState.Deleted AndAlso tdr("Connector_Key").ToString = Connector_Key Then
                             ' Rows read from the file are Unchanged after Read_As_Data_Set, so
-                            ' Delete only marks them and the loop can keep enumerating.
-                            ' AcceptChanges below drops them.
+                            ' Delete only marks them and the loop can keep enumerating; rows
+                            ' already marked are passed over. AcceptChanges below drops them.
                             tdr.Delete()
                         End If
                     Next
