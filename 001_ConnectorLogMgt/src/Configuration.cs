@@ -66,6 +66,7 @@ namespace Connector_Log_Mgt {
 
         private void Toolbar_Save_Click(object sender, EventArgs e) {
             dgv_Log_Table.EndEdit();
+            BindingContext[dgv_Log_Table.DataSource].EndCurrentEdit();
             m_Configuration.Configured = true;
             m_Configuration.Call_Service = true;
             m_Configuration.Robust_Logging = chk_Robust_Logging.Checked;
