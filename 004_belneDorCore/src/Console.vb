@@ -188,6 +188,7 @@ Public Class Console
         If Utility.Service_Control.Is_Running(My.Resources.Scheduler_Service_Name, Message) Then
             btn_Scheduler_Service.ForeColor = Color.DarkGreen
             btn_Scheduler_Service.Text = My.Resources.Message_Scheduler_Service_Running
+            btn_Scheduler_Service.ToolTipText = ""
             btn_Scheduler_Service.Image = My.Resources.stop_service
         Else
             btn_Scheduler_Service.ForeColor = Color.Red
