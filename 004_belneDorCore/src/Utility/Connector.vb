@@ -79,6 +79,8 @@ Public Class Connector
             Else
                 Throw New Exception(My.Resources.Error_Connector_Unsupported.Replace("{Connector_Key}", Connector_Key))
             End If
+        Catch ex As TargetInvocationException When ex.InnerException IsNot Nothing
+            rv.Error_Message = ex.InnerException.Message
         Catch ex As Exception
             rv.Error_Message = ex.Message
         End Try
@@ -136,10 +138,14 @@ Public Class Connector
             Dim l_Root_Path As String = My.Application.Info.DirectoryPath
             For Each s As String In My.Computer.FileSystem.GetFiles(l_Root_Path, FileIO.SearchOption.SearchTopLevelOnly, "Connector.*.dll")
 
-                Dim l_Connector_Assembly_Instance As Assembly = Assembly.LoadFrom(s)
-                Dim l_Connector_Type As Type = Assembly_Type(l_Connector_Assembly_Instance, Assembly_Fully_Quanified_Root_Name(l_Connector_Assembly_Instance) & "Connector")
-                Dim l_Connector_Status_Property As PropertyInfo = Assembly_Static_Property(l_Connector_Type, "Connector_Data")
-                rv.Add(CType(l_Connector_Status_Property.GetValue(Nothing, New Object() {}), Scheduler.Queue.Connector_Data))
+                Try
+                    Dim l_Connector_Assembly_Instance As Assembly = Assembly.LoadFrom(s)
+                    Dim l_Connector_Type As Type = Assembly_Type(l_Connector_Assembly_Instance, Assembly_Fully_Quanified_Root_Name(l_Connector_Assembly_Instance) & "Connector")
+                    Dim l_Connector_Status_Property As PropertyInfo = Assembly_Static_Property(l_Connector_Type, "Connector_Data")
+                    rv.Add(CType(l_Connector_Status_Property.GetValue(Nothing, New Object() {}), Scheduler.Queue.Connector_Data))
+                Catch ex As Exception
+                    ' Libraries that are not valid connectors are skipped.
+                End Try
 
             Next
         Catch ex As Exception
