@@ -514,7 +514,7 @@ Namespace Utility
                     If dv.Count > 0 Then
                         For Each dr As DataRowView In dv
                             Dim field As String = dr("Field_Name").ToString
-                            If data.Columns.Contains(field) AndAlso IsNumeric(row(field)) Then
+                            If data.Columns.Contains(field) AndAlso IsNumeric(row(field).ToString.TrimEnd("N"c, "S"c)) Then
                                 row(field) = GPS_Latitude_DMSC_To_Degrees(row(field).ToString)
                             End If
                         Next
@@ -532,7 +532,7 @@ Namespace Utility
                     If dv.Count > 0 Then
                         For Each dr As DataRowView In dv
                             Dim field As String = dr("Field_Name").ToString
-                            If data.Columns.Contains(field) AndAlso IsNumeric(row(field)) Then
+                            If data.Columns.Contains(field) AndAlso IsNumeric(row(field).ToString.TrimEnd("E"c, "W"c)) Then
                                 row(field) = GPS_Longitude_DMSC_To_Degrees(row(field).ToString)
                             End If
                         Next
@@ -546,14 +546,14 @@ Namespace Utility
                 'Add Any Extra Columns Created During Transformation
                 dv = Nothing
                 Dim dvIncomplete As Boolean = False
-                Dim Field_List As String = ""
+                Dim Field_List As String = "~"
                 ' Builds a "~"-joined list of defined names. Columns in data that are not found in
                 ' it get a new definition appended below.
                 For Each dr As DataRow In dtFields.Rows
                     Field_List += dr("Field_Name").ToString & "~"
                 Next
                 For Each dc As DataColumn In data.Columns
-                    If Not Field_List.Contains(dc.ColumnName) Then
+                    If Not Field_List.Contains("~" & dc.ColumnName & "~") Then
                         ' The six values fill the definition columns by position, so the
                         ' definition XML must keep the same column count and order. A different
                         ' layout makes Add fail, and the whole call then returns an error.
@@ -773,13 +773,12 @@ Namespace Utility
             Else
                 result = result.Replace("C", "N")
             End If
-            result = result.Replace("DDD", Math.Truncate(Latitude).ToString("000"))
-            Latitude = (Latitude - Math.Truncate(Latitude)) * 60
-            result = result.Replace("MM", Math.Truncate(Latitude).ToString("00"))
-            Latitude = (Latitude - Math.Truncate(Latitude)) * 60
-            ' Seconds are rounded while degrees and minutes are truncated. CInt rounds a half to
-            ' the nearest even number.
-            result = result.Replace("SS", CInt(Latitude).ToString("00"))
+            ' The whole value is rounded to seconds once, so a carry moves into minutes and
+            ' degrees. CLng rounds a half to the nearest even number.
+            Dim TotalSeconds As Long = CLng(Latitude * 3600)
+            result = result.Replace("DDD", (TotalSeconds \ 3600).ToString("000"))
+            result = result.Replace("MM", ((TotalSeconds \ 60) Mod 60).ToString("00"))
+            result = result.Replace("SS", (TotalSeconds Mod 60).ToString("00"))
             Return result
         End Function
 
@@ -819,11 +818,10 @@ Namespace Utility
             Else
                 result = result.Replace("C", "E")
             End If
-            result = result.Replace("DDD", Math.Truncate(Longitude).ToString("000"))
-            Longitude = (Longitude - Math.Truncate(Longitude)) * 60
-            result = result.Replace("MM", Math.Truncate(Longitude).ToString("00"))
-            Longitude = (Longitude - Math.Truncate(Longitude)) * 60
-            result = result.Replace("SS", CInt(Longitude).ToString("00"))
+            Dim TotalSeconds As Long = CLng(Longitude * 3600)
+            result = result.Replace("DDD", (TotalSeconds \ 3600).ToString("000"))
+            result = result.Replace("MM", ((TotalSeconds \ 60) Mod 60).ToString("00"))
+            result = result.Replace("SS", (TotalSeconds Mod 60).ToString("00"))
             Return result
         End Function
 
