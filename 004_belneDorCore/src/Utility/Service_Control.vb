@@ -61,14 +61,19 @@ Public NotInheritable Class Service_Control
 
     Public Shared Function Do_Start(ByVal Service_Name As String, Optional ByRef Error_Message As String = "") As Boolean
         Dim Return_Status As Boolean = True
-        ' There is no Try here. An unknown name, a start failure or a 90-second timeout throws to
-        ' the caller, and Error_Message is never set.
-        Dim svc As ServiceController = (From s In ServiceController.GetServices Where s.ServiceName = Service_Name).ToArray(0)
-        If (svc.Status = ServiceProcess.ServiceControllerStatus.Stopped) Then
-            svc.Start()
-            svc.WaitForStatus(ServiceProcess.ServiceControllerStatus.Running, (New TimeSpan(0, 1, 30)))
-            If (svc.Status <> ServiceControllerStatus.Running) Then Return_Status = False
-        End If
+        Try
+            ' An unknown name, a start failure or a 90-second timeout throws. The catch turns that
+            ' into a False return with the message.
+            Dim svc As ServiceController = (From s In ServiceController.GetServices Where s.ServiceName = Service_Name).ToArray(0)
+            If (svc.Status = ServiceProcess.ServiceControllerStatus.Stopped) Then
+                svc.Start()
+                svc.WaitForStatus(ServiceProcess.ServiceControllerStatus.Running, (New TimeSpan(0, 1, 30)))
+                If (svc.Status <> ServiceControllerStatus.Running) Then Return_Status = False
+            End If
+        Catch ex As Exception
+            Error_Message = ex.Message
+            Return_Status = False
+        End Try
         Return Return_Status
     End Function
 
