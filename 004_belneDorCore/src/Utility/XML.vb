@@ -46,9 +46,13 @@ Namespace Utility
                 ' The caller's table is added as is, so it must not already belong to a DataSet,
                 ' or this returns False.
                 ds.Tables.Add(dt)
-                ' This marks every row of the caller's table unchanged.
-                ds.AcceptChanges()
-                ds.WriteXml(File_Name)
+                Try
+                    ' This marks every row of the caller's table unchanged.
+                    ds.AcceptChanges()
+                    ds.WriteXml(File_Name)
+                Finally
+                    ds.Tables.Remove(dt)
+                End Try
             Catch ex As Exception
                 b_Return = False
             End Try
@@ -106,7 +110,7 @@ Namespace Utility
             Dim st As String = ""
             Try
                 Dim ds As New DataSet(XML_Data_Set_Name)
-                ds.Tables.Add(dt)
+                ds.Tables.Add(dt.Copy)
                 Dim sw As New StringWriter
                 ds.WriteXml(sw)
                 st = sw.ToString
