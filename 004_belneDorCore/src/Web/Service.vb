@@ -221,6 +221,8 @@ Public Class Service
             .MaxBytesPerRead = 2147483647
         End With
         SOAP_Version_Encoding.MessageVersion = MessageVersion.Soap12
+        Result.Elements.Remove(Of MessageEncodingBindingElement)()
+        Result.Elements.Insert(Result.Elements.Count - 1, SOAP_Version_Encoding)
 
         ' The CustomBinding is built from the elements of Create_Binding_SOAP_1_2, so its
         ' security, quotas and timeouts are the ones set there.
@@ -303,19 +305,19 @@ Public Class Service
             ' ContentLength has to match the number of bytes written. With ASCII that is one byte
             ' per character.
             WebRequest.ContentLength = byteArray.Length
-            Dim DataStream As Stream = WebRequest.GetRequestStream()
-            DataStream.Write(byteArray, 0, byteArray.Length)
-            ' The body must be fully written and the stream closed before GetResponse is called.
-            DataStream.Close()
+            Using DataStream As Stream = WebRequest.GetRequestStream()
+                DataStream.Write(byteArray, 0, byteArray.Length)
+                ' The body must be fully written and the stream closed before GetResponse is called.
+            End Using
 
             ' A non-success HTTP status throws a WebException here, and the Catch turns it into
             ' error text.
-            Dim WebResponse As WebResponse = WebRequest.GetResponse()
-
-            Dim StreamReader As New StreamReader(WebResponse.GetResponseStream())
-            TextResponse = StreamReader.ReadToEnd()
-            ' Closing the reader also closes the response stream, which releases the connection.
-            StreamReader.Close()
+            Using WebResponse As WebResponse = WebRequest.GetResponse()
+                Using StreamReader As New StreamReader(WebResponse.GetResponseStream())
+                    TextResponse = StreamReader.ReadToEnd()
+                    ' Closing the reader also closes the response stream, which releases the connection.
+                End Using
+            End Using
 
         Catch wr_Ex As Exception
             TextResponse = "ERROR :: " & wr_Ex.Source & " :: " & wr_Ex.Message
@@ -339,9 +341,9 @@ Public Class Service
         TextResponse = ""
 
         Try
-            ' ASCII bytes are also valid UTF-8, which agrees with the charset in the default
-            ' Content_Type. Non-ASCII characters become "?".
-            Dim byteArray As Byte() = Encoding.ASCII.GetBytes(POST_XML)
+            ' The body is encoded as UTF-8, which agrees with the charset in the default
+            ' Content_Type.
+            Dim byteArray As Byte() = Encoding.UTF8.GetBytes(POST_XML)
 
             ' Update the Seconds_Before_Timeout value to milliseconds
             Seconds_Before_Timeout = Seconds_Before_Timeout * 1000
@@ -369,19 +371,20 @@ Public Class Service
             WebRequest.Timeout = Seconds_Before_Timeout
             ' POST, GET
             WebRequest.Method = Method
-            WebRequest.ContentLength = byteArray.Length
 
-            ' GetRequestStream throws for a GET, so Method must be one that carries a body, such
-            ' as POST.
-            Dim DataStream As Stream = WebRequest.GetRequestStream()
-            DataStream.Write(byteArray, 0, byteArray.Length)
-            DataStream.Close()
+            ' A GET carries no body, so no length or request stream is set for it.
+            If Not String.Equals(Method, "GET", StringComparison.OrdinalIgnoreCase) Then
+                WebRequest.ContentLength = byteArray.Length
+                Using DataStream As Stream = WebRequest.GetRequestStream()
+                    DataStream.Write(byteArray, 0, byteArray.Length)
+                End Using
+            End If
 
-            Dim WebResponse As WebResponse = WebRequest.GetResponse
-
-            Dim StreamReader As New StreamReader(WebResponse.GetResponseStream())
-            TextResponse = StreamReader.ReadToEnd()
-            StreamReader.Close()
+            Using WebResponse As WebResponse = WebRequest.GetResponse
+                Using StreamReader As New StreamReader(WebResponse.GetResponseStream())
+                    TextResponse = StreamReader.ReadToEnd()
+                End Using
+            End Using
 
             ' Remove Password from memory
             WebRequest = Nothing
