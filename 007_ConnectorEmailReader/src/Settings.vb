@@ -43,6 +43,7 @@ Public Class Settings
                 .Columns.Add("Filter on Subject", System.Type.GetType("System.String"))
                 .Columns.Add("Save Body", System.Type.GetType("System.String"))
                 .Columns.Add("Save Attachments", System.Type.GetType("System.String"))
+                .Columns.Add("Delete After Download", System.Type.GetType("System.String"))
                 .Columns.Add("Output Folder", System.Type.GetType("System.String"))
                 .Columns.Add("Company", System.Type.GetType("System.String"))
                 .Columns.Add("Account Number", System.Type.GetType("System.String"))
