@@ -103,8 +103,9 @@ Public Class Connector
     Public Shared Function Display_Configuration_Dialog() As DialogResult
         Dim x As DialogResult = Windows.Forms.DialogResult.None
         Try
-            Dim frm As New Configuration
-            x = frm.ShowDialog
+            Using frm As New Configuration
+                x = frm.ShowDialog
+            End Using
         Catch ex As Exception
             x = DialogResult.Abort
         End Try
@@ -427,7 +428,7 @@ Public Class Connector
         belneDor_Core.Data.Logging.Write(belneDor_Core.Utility.Configuration.Connectors.File_Path_And_Name_Log_File(Key),
                                 New belneDor_Core.Data.Logging.Log_Entry_Item(
                                         Name, Source_Sub,
-                                        belneDor_Core.Data.Logging.Log_Entry_Type.Error_Critical,
+                                        Entry_Type,
                                         True,
                                         Message,
                                         Additional_Data
