@@ -261,6 +261,9 @@ Public Class Configuration
 
             Dim Error_Message As String = ""
             Settings.Save(m_Configuration, Error_Message)
+            If Not String.IsNullOrEmpty(Error_Message) Then
+                Throw New Exception(Error_Message)
+            End If
 
             Me.m_Configuration_Changes_Saved = True
 
