@@ -119,7 +119,7 @@ Public Class Connector
     End Sub
 
     Private Shared Sub Log_Message(ByVal Source_Sub As String, ByVal Message As String, Optional ByVal Entry_Type As Logging.Log_Entry_Type = Logging.Log_Entry_Type.Unknown, Optional ByVal Additional_Data As String = "")
-        Logging.Write(belneDor_Core.Utility.Configuration.Connectors.File_Path_And_Name_Log_File(Key), New Logging.Log_Entry_Item(Name, Source_Sub, Logging.Log_Entry_Type.Information, True, Message, Additional_Data))
+        Logging.Write(belneDor_Core.Utility.Configuration.Connectors.File_Path_And_Name_Log_File(Key), New Logging.Log_Entry_Item(Name, Source_Sub, Entry_Type, True, Message, Additional_Data))
     End Sub
 
 #End Region
@@ -167,7 +167,7 @@ Public Class Connector
             If m_Configuration.Last_Run_Date.ToString = "0" OrElse m_Configuration.Last_Run_Date.ToString = "" Then
                 Last_Run_Date = DateTime.MinValue
             Else
-                Last_Run_Date = m_Execution_Command.This_Run_Date
+                Last_Run_Date = m_Configuration.Last_Run_Date
             End If
             ' When Call_Service is False nothing is fetched; the Else branch at the end writes
             ' an error file instead.
@@ -346,7 +346,7 @@ Public Class Connector
 
             ' The body must be a JSON array of LvmResult. The "ERROR" text from Get_LVM_Unit
             ' fails here, and the function returns Nothing.
-            Dim LVM_outList As LvmResult() = JsonConvert.DeserializeObject(Of LvmResult())(Replace(SOAP_Response, Chr(34), "'", , , CompareMethod.Text))
+            Dim LVM_outList As LvmResult() = JsonConvert.DeserializeObject(Of LvmResult())(SOAP_Response)
 
 
             Dim dt As New DataTable("LVM_V2_Unit_Out")
@@ -436,7 +436,7 @@ Public Class Connector
             End If
             Log_Message_Robust("Unit_Interval_Data_Fetch(LVM_V2)", " Retrieved Unit response", Logging.Log_Entry_Type.Debug_Data)
 
-            Dim LVM_outList As LvmResult() = JsonConvert.DeserializeObject(Of LvmResult())(Replace(SOAP_Response, Chr(34), "'", , , CompareMethod.Text))
+            Dim LVM_outList As LvmResult() = JsonConvert.DeserializeObject(Of LvmResult())(SOAP_Response)
             Dim dt As New DataTable("LVM_V2_Unit_Interval_Out")
 
             dt.Columns.Add("id", GetType(String))
@@ -679,16 +679,16 @@ Public Class Connector
             Dim fromdate As String
             Dim URI As String
 
-            If m_Configuration.Last_Run_Date.ToString = "" Or m_Configuration.Last_Run_Date.ToString = "0" Then
-                ' In a .NET custom format "/" is the current culture's date separator, so the
-                ' dates sent depend on the culture of the machine running the connector.
-                fromdate = Now.AddDays(-7).ToString("yyyy/MM/dd HH:mm")
+            If m_Configuration.Last_Run_Date = DateTime.MinValue Then
+                ' Dates are formatted with the invariant culture, so "/" is always sent as a
+                ' slash whatever the culture of the machine running the connector.
+                fromdate = Now.AddDays(-7).ToString("yyyy/MM/dd HH:mm", System.Globalization.CultureInfo.InvariantCulture)
             Else
-                fromdate = m_Configuration.Last_Run_Date.ToString("yyyy/MM/dd HH:mm")
+                fromdate = m_Configuration.Last_Run_Date.ToString("yyyy/MM/dd HH:mm", System.Globalization.CultureInfo.InvariantCulture)
             End If
             URI = m_Configuration.Service_Unit_Interval_URI
             URI = URI.Replace("<sessionId>", Session_ID)
-            URI = URI.Replace("<todate>", Now().ToString("yyyy/MM/dd HH:mm"))
+            URI = URI.Replace("<todate>", Now().ToString("yyyy/MM/dd HH:mm", System.Globalization.CultureInfo.InvariantCulture))
             URI = URI.Replace("<fromdate>", fromdate)
             ' Only spaces are encoded. The space between date and time becomes %20, while "/"
             ' and ":" are sent as they are.
