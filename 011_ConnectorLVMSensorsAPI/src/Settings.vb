@@ -157,9 +157,9 @@ Public Class Settings
     End Function
 
     Private Shared Sub Protect_Configuration(ByRef m_Configuration As Configuration_Data)
-        If m_Configuration.Service_Unit_URI.Trim().Length() = 0 Then m_Configuration.Service_Unit_URI = My.Settings.Web_Service_Unit_URI
-        If m_Configuration.Service_Unit_Interval_URI.Trim().Length() = 0 Then m_Configuration.Service_Unit_Interval_URI = My.Settings.Web_Service_Unit_Interval_URI
-        If m_Configuration.Output_Folder.Trim().Length() = 0 Then m_Configuration.Output_Folder = My.Computer.FileSystem.SpecialDirectories.Desktop()
+        If String.IsNullOrWhiteSpace(m_Configuration.Service_Unit_URI) Then m_Configuration.Service_Unit_URI = My.Settings.Web_Service_Unit_URI
+        If String.IsNullOrWhiteSpace(m_Configuration.Service_Unit_Interval_URI) Then m_Configuration.Service_Unit_Interval_URI = My.Settings.Web_Service_Unit_Interval_URI
+        If String.IsNullOrWhiteSpace(m_Configuration.Output_Folder) Then m_Configuration.Output_Folder = My.Computer.FileSystem.SpecialDirectories.Desktop()
     End Sub
 
     Private Shared Sub Create_Default_Row(ByRef dt As DataTable)
@@ -250,7 +250,7 @@ Public Class Settings
     End Sub
 
     Private Shared Sub Ensure_Last_Run_Date(ByRef l_Configuration As Configuration_Data)
-        If IsNothing(l_Configuration.Last_Run_Date) Then
+        If l_Configuration.Last_Run_Date = Date.MinValue Then
             l_Configuration.Last_Run_Date = Now.AddMinutes(-15)
             Settings.Save(l_Configuration)
         End If
