@@ -15,8 +15,10 @@ Module Extensions
         For Each item As T In data
             Dim row = table.NewRow()
             For Each itemProp As PropertyDescriptor In properties
-                ' A property value of Nothing is stored as an empty string.
-                row(itemProp.Name) = If(itemProp.GetValue(item), "")
+                ' A property value of Nothing is stored as an empty string in string or object
+                ' columns, and as DBNull in typed columns.
+                Dim colType = table.Columns(itemProp.Name).DataType
+                row(itemProp.Name) = If(itemProp.GetValue(item), If(colType Is GetType(String) OrElse colType Is GetType(Object), CObj(""), DBNull.Value))
             Next
             table.Rows.Add(row)
         Next
