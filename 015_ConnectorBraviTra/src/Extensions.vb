@@ -16,7 +16,7 @@ Module Extensions
         For Each item As T In data
             Dim row As DataRow = table.NewRow()
             For Each prop As PropertyDescriptor In props
-                row(prop.Name) = If(prop.GetValue(item), "")
+                row(prop.Name) = If(prop.GetValue(item), If(prop.PropertyType Is GetType(String), CObj(""), DBNull.Value))
             Next
             table.Rows.Add(row)
         Next
