@@ -227,8 +227,8 @@ Public Class Settings
     Private Shared Sub Protect_Configuration(ByRef m_Configuration As Configuration_Data)
 
         'Service_URI
-        If m_Configuration.Service_URI.Trim.Length = 0 Then m_Configuration.Service_URI = My.Settings.Service_URI
-        If m_Configuration.Output_Folder.Trim.Length = 0 Then m_Configuration.Output_Folder = My.Computer.FileSystem.SpecialDirectories.Desktop
+        If Trim(m_Configuration.Service_URI).Length = 0 Then m_Configuration.Service_URI = My.Settings.Service_URI
+        If Trim(m_Configuration.Output_Folder).Length = 0 Then m_Configuration.Output_Folder = My.Computer.FileSystem.SpecialDirectories.Desktop
 
     End Sub
 
