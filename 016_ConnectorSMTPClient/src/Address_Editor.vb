@@ -79,7 +79,7 @@ Public Class Address_Editor
 
         For Each s In dgv_Addresses.Rows
 
-            If Not IsNothing(s.cells(0).value) Then
+            If Not IsNothing(s.cells(0).value) AndAlso Not IsDBNull(s.cells(0).value) AndAlso s.cells(0).value.ToString <> "" Then
                 sAddresses = sAddresses & s.cells(0).value.ToString & ";"
             End If
 
