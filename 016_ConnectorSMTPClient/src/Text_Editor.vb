@@ -22,7 +22,7 @@ Public Class Text_Editor
 
         Try
             ' The handler is attached before the text is loaded below, so loading the text also
-            ' raises Configuration_Changed.
+            ' raises Configuration_Changed; the label is cleared again after the load.
             Add_Handlers()
             lbl_Change_State.Text = ""
         Catch ex As Exception
@@ -39,6 +39,7 @@ Public Class Text_Editor
             Me.Text = "Email Body Editor"
             rtb_Text.Text = Body
         End If
+        lbl_Change_State.Text = ""
 
     End Sub
     Private Sub Add_Handlers()
