@@ -12,7 +12,7 @@ Public Class Configuration
 
     Public Sub dgv_Output_Folder_DoubleClick(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles dgv_Portlet_Details.CellDoubleClick
         ' A row-header double-click gives column index -1, which matches no column and is ignored.
-        If e.ColumnIndex = dgv_Portlet_Details.Columns.Item("Output Folder").Index Then 'Only do this for the output folder column
+        If e.RowIndex >= 0 AndAlso e.ColumnIndex = dgv_Portlet_Details.Columns.Item("Output Folder").Index Then 'Only do this for the output folder column
             ' A null or DBNull cell converts to an empty string, so the dialog then starts at its
             ' root folder.
             dgv_Portlet_Details.Rows.Item(e.RowIndex).Cells(e.ColumnIndex).Value = Browse_For_Folder(Convert.ToString(dgv_Portlet_Details.Rows.Item(e.RowIndex).Cells(e.ColumnIndex).Value))
@@ -151,6 +151,7 @@ Public Class Configuration
 
         AddHandler tb_Account.TextChanged, AddressOf Configuration_Changed
         AddHandler tb_Company.TextChanged, AddressOf Configuration_Changed
+        AddHandler dgv_Portlet_Details.CellValueChanged, AddressOf Field_List_CellValueChanged
     End Sub
 
     ''' <summary>
@@ -233,6 +234,8 @@ Public Class Configuration
                 Col_Index = dgv_Portlet_Details.Columns.Item("Portlet_Name(.xml)").Index
                 dgv_Portlet_Details.Columns.RemoveAt(Col_Index)
                 Dim _Portlet_Name As New DataGridViewComboBoxColumn
+                _Portlet_Name.Name = "Portlet_Name(.xml)"
+                _Portlet_Name.DataPropertyName = "Portlet_Name(.xml)"
                 ' The combo items are the names in column 0 of Portlets_Table, in table order.
                 For Each Current_Row As Object In m_Configuration.Portlets_Table.Rows
                     With _Portlet_Name
@@ -293,6 +296,7 @@ Public Class Configuration
 
                 'Add table content
                 For Each _Row As DataGridViewRow In dgv_Portlet_Details.Rows
+                    If _Row.IsNewRow Then Continue For
                     Dim _New_DR As DataRow = _Portlet_Details_Table.NewRow
                     For Each _Column As DataColumn In _Portlet_Details_Table.Columns
                         _New_DR.Item(_Column.ColumnName) = _Row.Cells.Item(_Column.ColumnName).Value
