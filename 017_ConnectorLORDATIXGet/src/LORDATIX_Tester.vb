@@ -108,6 +108,7 @@ Public Class LORDATIX_Tester
                 Status.Text = "POST XML Not provided."
             End If
         Catch ex As Exception
+            Cursor = Cursors.Default
             MsgBox(ex.Message, MsgBoxStyle.Critical, "Fatal Error")
             Status.Text = "Fatal Error :: " & ex.Message
 
@@ -163,12 +164,12 @@ Public Class LORDATIX_Tester
     End Sub
 
     Private Sub Post_XML_Label_Click(sender As Object, e As EventArgs) Handles Post_XML_Label.Click
-        ' Clipboard.SetText throws on an empty string, and this handler has no catch.
-        Clipboard.SetText(POST_xml.Text.Trim)
+        ' Clipboard.SetText throws on an empty string, so empty text is not copied.
+        If POST_xml.Text.Trim.Length > 0 Then Clipboard.SetText(POST_xml.Text.Trim)
     End Sub
 
     Private Sub Return_XML_Label_Click(sender As Object, e As EventArgs) Handles Return_XML_Label.Click
-        Clipboard.SetText(Return_xml.Text.Trim)
+        If Return_xml.Text.Trim.Length > 0 Then Clipboard.SetText(Return_xml.Text.Trim)
     End Sub
 
     Private Sub cbo_Portlets_SelectionChanged() Handles cbo_Portlets.SelectedValueChanged
