@@ -135,6 +135,8 @@ Public Class Configuration
         AddHandler data_Output_File_Name.TextChanged, AddressOf Configuration_Changed
         AddHandler data_Name_Output_Set.TextChanged, AddressOf Configuration_Changed
         AddHandler data_Name_Output_Row.TextChanged, AddressOf Configuration_Changed
+        AddHandler data_SOAP_Response_Source_Data_Table_Name.TextChanged, AddressOf Configuration_Changed
+        AddHandler data_SOAP_Request_Template.TextChanged, AddressOf Configuration_Changed
 
         '   Checkboxes.
         AddHandler data_Call_Service.CheckedChanged, AddressOf Configuration_Changed
