@@ -83,9 +83,10 @@ Public Class Connector
 		Dim ret As System.Windows.Forms.DialogResult = System.Windows.Forms.DialogResult.None
 
 		Try
-			Dim f As New Configuration
+			Using f As New Configuration
 
-			ret = f.ShowDialog()
+				ret = f.ShowDialog()
+			End Using
 
 		Catch ex As Exception
 			' Any failure to build or show the form is reported as Abort instead of being thrown
