@@ -1300,7 +1300,7 @@ Public Class Connector
     ''' <param name="Additional_Data">XML formatted Additional Data for the log entry (defaults to blank string)</param>
     Private Shared Sub Log_Message(Source_Sub As String, Message As String, Optional Entry_Type As Logging.Log_Entry_Type = Logging.Log_Entry_Type.Undefined, Optional Additional_Data As String = "")
         Dim strPath As String = Utility.Configuration.Connectors.File_Path_And_Name_Log_File(Key)
-        Data.Logging.Write(strPath, New Logging.Log_Entry_Item(Name, Source_Sub, Logging.Log_Entry_Type.Process_Message, True, Message, Additional_Data))
+        Data.Logging.Write(strPath, New Logging.Log_Entry_Item(Name, Source_Sub, Entry_Type, True, Message, Additional_Data))
     End Sub
 
     ''' <summary>

@@ -731,7 +731,7 @@ Public Class Connector
 
         'User Initiated and OPERATIONAL/FORGET/UNEXPECTED messages.
         belneDor_Core.Data.Logging.Write(belneDor_Core.Utility.Configuration.Connectors.File_Path_And_Name_Log_File(Key),
-                                  New belneDor_Core.Data.Logging.Log_Entry_Item(Name, Source_Sub, belneDor_Core.Data.Logging.Log_Entry_Type.Operational_Error, True, Message, Additional_Data))
+                                  New belneDor_Core.Data.Logging.Log_Entry_Item(Name, Source_Sub, Entry_Type, True, Message, Additional_Data))
 
     End Sub
 
