@@ -383,7 +383,7 @@ Public Class Settings
     ' Current configuration is written back to disk, after being protected.
     ' ----------------------------------------------------------------
     Private Shared Sub Ensure_Last_Run_Date(ByRef l_Configuration As Configuration_Data)
-        If IsNothing(l_Configuration.Last_Run_Date) Then
+        If l_Configuration.Last_Run_Date = Date.MinValue Then
             l_Configuration.Last_Run_Date = Now.AddMinutes(-15)
             Call Settings.Save(l_Configuration)
         End If

@@ -331,7 +331,7 @@ Public Class Settings
     End Sub
 
     Private Shared Sub Ensure_Last_Run_Date(ByRef l_Configuration As Configuration_Data)
-        If IsNothing(l_Configuration.Last_Run_Date) Then
+        If l_Configuration.Last_Run_Date = Date.MinValue Then
             l_Configuration.Last_Run_Date = DateAdd(DateInterval.Minute, -15, Date.Now)
             Save(l_Configuration)
         End If

@@ -254,7 +254,7 @@ Public Class Settings
     ''' Save is called without Error_Message, so a failed save here goes unreported.
     ''' </summary>
     Private Shared Sub Ensure_Last_Run_Date(ByRef l_Configuration As Configuration_Data)
-        If IsNothing(l_Configuration.Last_Run_Date) = True Then
+        If l_Configuration.Last_Run_Date = Date.MinValue Then
             l_Configuration.Last_Run_Date = Now.AddMinutes(-15)
             Save(l_Configuration)
         End If
