@@ -330,7 +330,7 @@ Public Class Settings
     Private Shared Sub Protect_Configuration(ByRef m_Configuration As Configuration_Data)
 
         ' be sure we always have something in service_uri
-        If m_Configuration.Service_URI.Trim.Length = 0 Then
+        If Trim(m_Configuration.Service_URI).Length = 0 Then
             ' A blank or whitespace-only address is never saved. Example: "   " is stored as
             ' My.Settings.Service_URI.
             m_Configuration.Service_URI = My.Settings.Service_URI

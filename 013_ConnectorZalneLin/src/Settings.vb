@@ -276,13 +276,13 @@ Public Class Settings
 	Private Shared Sub Protect_Configuration(ByRef m_Configuration As Configuration_Data)
 
 		' Whitespace-only values count as empty and are replaced.
-		If m_Configuration.Service_URI.Trim.Length = 0 Then
+		If Trim(m_Configuration.Service_URI).Length = 0 Then
 
 			m_Configuration.Service_URI = My.Settings.Service_URI
 
 		End If
 
-		If m_Configuration.Output_Folder.Trim.Length = 0 Then
+		If Trim(m_Configuration.Output_Folder).Length = 0 Then
 
 			m_Configuration.Output_Folder = My.Computer.FileSystem.SpecialDirectories.Desktop
 

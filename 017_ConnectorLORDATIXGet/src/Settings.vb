@@ -401,9 +401,9 @@ Public Class Settings
     ''' </summary>
     Private Shared Sub Protect_Configuration(ByRef m_Configuration As Configuration_Data)
 
-        If m_Configuration.Service_URI.Trim.Length = 0 Then m_Configuration.Service_URI = My.Settings.Service_URI
-        If m_Configuration.Output_Folder.Trim.Length = 0 Then m_Configuration.Output_Folder = My.Computer.FileSystem.SpecialDirectories.Desktop
-        If m_Configuration.LORDATIX_Portlet_Files.Trim.Length = 0 Then m_Configuration.LORDATIX_Portlet_Files = My.Settings.LORDATIX_Portlet_Files
+        If Trim(m_Configuration.Service_URI).Length = 0 Then m_Configuration.Service_URI = My.Settings.Service_URI
+        If Trim(m_Configuration.Output_Folder).Length = 0 Then m_Configuration.Output_Folder = My.Computer.FileSystem.SpecialDirectories.Desktop
+        If Trim(m_Configuration.LORDATIX_Portlet_Files).Length = 0 Then m_Configuration.LORDATIX_Portlet_Files = My.Settings.LORDATIX_Portlet_Files
     End Sub
 #End Region
 
