@@ -86,6 +86,7 @@ Public Class Configuration
 
         ' This event fires as soon as a cell is first edited, before the value is committed.
         AddHandler dgv_Portlet_Details.CurrentCellDirtyStateChanged, AddressOf Configuration_Changed
+        AddHandler dgv_Portlet_Details.CellValueChanged, AddressOf Field_List_CellValueChanged
     End Sub
     Private Function Browse_For_Folder(ByVal orig_Path As String) As String
         With Folder_Browser_Dialog
@@ -181,6 +182,7 @@ Public Class Configuration
                     objTable.Columns.Add(col.Name)
                 Next
                 For Each row As DataGridViewRow In dgv_Portlet_Details.Rows
+                    If row.IsNewRow Then Continue For
                     objRow = objTable.NewRow
 
                     For Each objColumn In objTable.Columns

@@ -12,8 +12,8 @@ Public Class Configuration
 
         ' RowIndex is -1 for the header row, which is excluded here.
         If e.ColumnIndex = dgv_Portlet_Details.Columns("PS File").Index AndAlso e.RowIndex >= 0 Then
-            dgv_Portlet_Details.Rows(e.RowIndex).Cells(e.ColumnIndex).Value = _
-                Browse_For_File(My.Computer.FileSystem().SpecialDirectories.Desktop)
+            Dim file_Path As String = Browse_For_File(My.Computer.FileSystem().SpecialDirectories.Desktop)
+            If file_Path <> "" Then dgv_Portlet_Details.Rows(e.RowIndex).Cells(e.ColumnIndex).Value = file_Path
         End If
     End Sub
     Public Sub dgv_Portlet_Details_CellFormatting(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellFormattingEventArgs) _
@@ -86,6 +86,7 @@ Public Class Configuration
 
         ' This event fires as soon as a cell is first edited, before the value is committed.
         AddHandler dgv_Portlet_Details.CurrentCellDirtyStateChanged, AddressOf Configuration_Changed
+        AddHandler dgv_Portlet_Details.CellValueChanged, AddressOf Field_List_CellValueChanged
     End Sub
     Private Function Browse_For_File(ByVal orig_Path As String) As String
         With New OpenFileDialog
@@ -93,8 +94,7 @@ Public Class Configuration
             If .ShowDialog = DialogResult.OK Then
                 Browse_For_File = .FileName
             Else
-                ' Cancelling returns an empty string, so cancelling a double-click browse clears
-                ' the cell.
+                ' Cancelling returns an empty string, which the double-click browse ignores.
                 Browse_For_File = ""
             End If
         End With
@@ -175,6 +175,7 @@ Public Class Configuration
                     objTable.Columns.Add(col.Name)
                 Next
                 For Each row As DataGridViewRow In dgv_Portlet_Details.Rows
+                    If row.IsNewRow Then Continue For
                     objRow = objTable.NewRow
 
                     For Each objColumn In objTable.Columns
