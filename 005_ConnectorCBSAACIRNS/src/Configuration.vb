@@ -115,7 +115,8 @@ Public Class Configuration
                 .Source_Folder = tb_Upload_Folder.Text
                 .Robust_Logging = chk_Robust_Logging.Checked
             End With
-            Settings.Save(m_Configuration, "")
+            Dim Error_Message As String = ""
+            If Not Settings.Save(m_Configuration, Error_Message) Then Throw New Exception(Error_Message)
 
             ' Set flag to indicate configuration changes have been saved.
             m_Configuration_Changes_Saved = True

@@ -134,7 +134,8 @@ Public Class Configuration
                 .Dest_Folder = tb_Dest_Folder.Text
                 .Robust_Logging = chk_Robust_Logging.Checked
             End With
-            Settings.Save(m_Configuration, "")
+            Dim Error_Message As String = ""
+            If Not Settings.Save(m_Configuration, Error_Message) Then Throw New Exception(Error_Message)
             m_Configuration_Changes_Saved = True
         Catch ex As Exception
             MsgBox(ex.Message)

@@ -168,7 +168,8 @@ Public Class Configuration
                 .unit_Enabled = chk_Unit_Enabled.Checked
                 .interval_Enabled = chk_Interval_Enabled.Checked
 
-                Settings.Save(m_Configuration, "")
+                Dim Error_Message As String = ""
+                If Not Settings.Save(m_Configuration, Error_Message) Then Throw New Exception(Error_Message)
                 m_Configuration_Changes_Saved = True
 
             Catch ex As Exception

@@ -185,7 +185,8 @@ Public Class Configuration
                 Next
                 .BAT_Table = objTable
 
-                Settings.Save(m_Configuration, "")
+                Dim Error_Message As String = ""
+                If Not Settings.Save(m_Configuration, Error_Message) Then Throw New Exception(Error_Message)
                 'settings have been saved via the user dialog, so inform dialog for exit
                 m_Configuration_Changes_Saved = True
             End With

@@ -135,7 +135,8 @@ Public Class Configuration
                 .Company = tb_Company.Text.Trim
             End With
 
-            Settings.Save(m_Configuration, "")
+            Dim Error_Message As String = ""
+            If Not Settings.Save(m_Configuration, Error_Message) Then Throw New Exception(Error_Message)
             m_Configuration_Changes_Saved = True
 
         Catch e As Exception

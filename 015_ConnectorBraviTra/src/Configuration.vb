@@ -164,7 +164,8 @@ Public Class Configuration
                 .Last_Transaction_ID = Me.tb_Last_TransactionID.Text
                 .User_Reference_ID = Me.tb_UserID.Text
 
-                Settings.Save(m_Configuration, "")
+                Dim Error_Message As String = ""
+                If Not Settings.Save(m_Configuration, Error_Message) Then Throw New Exception(Error_Message)
                 m_Configuration_Changes_Saved = True
             End With
         Catch ex As Exception

@@ -306,7 +306,8 @@ Public Class Configuration
                 .Portlet_Details_Table = _Portlet_Details_Table
 
                 'Write out the settings
-                Settings.Save(m_Configuration, "")
+                Dim Error_Message As String = ""
+                If Not Settings.Save(m_Configuration, Error_Message) Then Throw New Exception(Error_Message)
 
                 ' Set only after Settings.Save returns, so it means a write completed.
                 m_Configuration_Changes_Saved = True

@@ -260,7 +260,8 @@ Public Class Configuration
                 .Field_Definition_XML = XML.Create_XML_String_From_Data_Table(CType(Field_List.DataSource, DataTable).Copy, "Fields", "Field")
 
                 '   Save the configuration to permenant storage.
-                Settings.Save(m_Configuration, "")
+                Dim Error_Message As String = ""
+                If Not Settings.Save(m_Configuration, Error_Message) Then Throw New Exception(Error_Message)
 
                 '   Set the configuration changes saved flag to true.
                 m_Configuration_Changes_Saved = True
