@@ -13,7 +13,7 @@ Public Class Configuration
         ' RowIndex is -1 for the header row, which is excluded here.
         If (e.ColumnIndex = dgv_Portlet_Details.Columns("Root Directory").Index OrElse e.ColumnIndex = dgv_Portlet_Details.Columns("Destination Folder").Index) AndAlso e.RowIndex >= 0 Then
             dgv_Portlet_Details.Rows(e.RowIndex).Cells(e.ColumnIndex).Value = _
-                Browse_For_Folder(dgv_Portlet_Details.Rows(e.RowIndex).Cells(e.ColumnIndex).Value.ToString)
+                Browse_For_Folder(Convert.ToString(dgv_Portlet_Details.Rows(e.RowIndex).Cells(e.ColumnIndex).Value))
         End If
     End Sub
     Public Sub dgv_Portlet_Details_CellFormatting(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellFormattingEventArgs) _
