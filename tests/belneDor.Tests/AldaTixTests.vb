@@ -6,10 +6,12 @@ Imports Connector_AldaTix
 Public Class AldaTixTests
 
     Private Const Fields As String = "<Fields><Field><Field_Name>databaseInsertionTime</Field_Name><Include>true</Include><Data_Type>20</Data_Type><Nullable>false</Nullable><Default_If_Blank></Default_If_Blank><Conversion>0</Conversion></Field>" &
-        "<Field><Field_Name>speed</Field_Name><Include>true</Include><Data_Type>11</Data_Type><Nullable>false</Nullable><Default_If_Blank>0</Default_If_Blank><Conversion>60</Conversion></Field></Fields>"
+        "<Field><Field_Name>speed</Field_Name><Include>true</Include><Data_Type>11</Data_Type><Nullable>false</Nullable><Default_If_Blank>0</Default_If_Blank><Conversion>60</Conversion></Field>" &
+        "<Field><Field_Name>latitude</Field_Name><Include>true</Include><Data_Type>1</Data_Type><Nullable>false</Nullable><Default_If_Blank></Default_If_Blank><Conversion>72</Conversion></Field>" &
+        "<Field><Field_Name>longitude</Field_Name><Include>true</Include><Data_Type>1</Data_Type><Nullable>false</Nullable><Default_If_Blank></Default_If_Blank><Conversion>71</Conversion></Field></Fields>"
 
     Private Shared Function Record(ByVal Id As Integer, ByVal Inserted As Date, ByVal Speed As String) As String
-        Return "<Record><id>" & Id & "</id><speed>" & Speed & "</speed><driver>D" & Id & "</driver><databaseInsertionTime>" & Inserted.ToUniversalTime.ToString("yyyy-MM-ddTHH:mm:ss.fff") & "Z</databaseInsertionTime></Record>"
+        Return "<Record><id>" & Id & "</id><speed>" & Speed & "</speed><driver>D" & Id & "</driver><latitude>0513027N</latitude><longitude>-122.99999</longitude><databaseInsertionTime>" & Inserted.ToUniversalTime.ToString("yyyy-MM-ddTHH:mm:ss.fff") & "Z</databaseInsertionTime></Record>"
     End Function
 
     Private Shared Function Run(ByVal Folder As String, ByVal Password As String, Optional ByVal Last_Run_Date As Date = Nothing) As Process.Execution.Execution_Command
@@ -51,6 +53,10 @@ Public Class AldaTixTests
         Assert.Equal({"2", "3"}, Records.Select(Function(r) r.Element("id").Value))
         ' Conversion 60 is kilometres to miles per hour.
         Assert.Equal(62.137, CDbl(Records(0).Element("speed").Value), 2)
+        ' Conversion 72 reads DDDMMSS and a compass letter as degrees; 71 writes degrees as
+        ' DDDMMSS and a letter, the seconds rounding up into the minutes.
+        Assert.Equal("51.508", Records(0).Element("latitude").Value)
+        Assert.Equal("1230000W", Records(0).Element("longitude").Value)
         ' A field the definitions don't know is added to them, not included.
         Assert.Contains("<Field_Name>driver</Field_Name><Include>false</Include>", Settings.Read().Field_Definition_XML.Replace(vbLf, "").Replace(vbCr, "").Replace(" ", ""))
         Assert.Equal(First.ToString("yyyy-MM-dd HH:mm:ss"), Settings.Read().Last_Run_Date.ToString("yyyy-MM-dd HH:mm:ss"))

@@ -8,7 +8,7 @@ Public Class LVMSensorsAPITests
     Private Const Data As String = "/tmp/belneDor_stubs/lvm"
 
     Private Shared Function Reading(ByVal Id As Integer, ByVal Stamp As Date, ByVal Sensors As String) As String
-        Return "{""id"":" & Id & ",""name"":""Truck " & Id & """,""speed"":50,""uniqueId"":""U" & Id & """,""timestamp"":""" & Stamp.ToString("yyyy-MM-dd HH:mm:ss") & """,""sensors"":{" & Sensors & "}}"
+        Return "{""id"":" & Id & ",""name"":""O'Neil's truck " & Id & """,""speed"":50,""uniqueId"":""U" & Id & """,""timestamp"":""" & Stamp.ToString("yyyy-MM-dd HH:mm:ss") & """,""sensors"":{" & Sensors & "}}"
     End Function
 
     Private Shared Function Run(ByVal Folder As String, ByVal Password As String, Optional ByVal Last_Run_Date As Date = Nothing) As Process.Execution.Execution_Command
@@ -41,13 +41,23 @@ Public Class LVMSensorsAPITests
 
         Run(Folder, "belnedor", Now.AddMinutes(-15))
 
-        Assert.Equal({"1", "2"}, Output(Folder, "LVM_V2_Unit_Last_Report-").Descendants("id").Select(Function(e) e.Value))
+        Dim Units As XDocument = Output(Folder, "LVM_V2_Unit_Last_Report-")
+        Assert.Equal({"1", "2"}, Units.Descendants("id").Select(Function(e) e.Value))
+        ' An apostrophe in a value is kept.
+        Assert.Equal("O'Neil's truck 1", Units.Descendants("name").First.Value)
         Dim Interval As XDocument = Output(Folder, "LVM_V2_Unit_Interval-")
         Assert.Equal(4, Interval.Descendants("LVM_V2_Unit_Interval_Out").Count)
         Assert.Contains(Interval.Descendants("LVM_V2_Unit_Interval_Out"), Function(e) e.Element("SensorName").Value = "fuel" AndAlso e.Element("SensorValue").Value = "1,5")
 
         File.AppendAllLines(Path.Combine(Data, "readings.jsonl"), {Reading(2, Now, """temp"":""25"",""fuel"":""79""")})
-        Run(Folder, "belnedor")
+        ' The window is sent with slashes also where the machine's date separator is a dot.
+        Dim Culture As Globalization.CultureInfo = Threading.Thread.CurrentThread.CurrentCulture
+        Threading.Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo("de-DE")
+        Try
+            Run(Folder, "belnedor")
+        Finally
+            Threading.Thread.CurrentThread.CurrentCulture = Culture
+        End Try
 
         Interval = Output(Folder, "LVM_V2_Unit_Interval-")
         Assert.Equal({"25", "79"}, Interval.Descendants("SensorValue").Select(Function(e) e.Value))
