@@ -591,26 +591,19 @@ Public Class Connector
             request_msg.ContentType = "application/x-www-form-urlencoded"
             ' Set the ContentLength property of the WebRequest.
             request_msg.ContentLength = byteArray.Length
-            ' Get the request stream.
-            Dim dataStream As IO.Stream = request_msg.GetRequestStream()
-            ' Write the data to the request stream.
-            dataStream.Write(byteArray, 0, byteArray.Length)
-            ' Close the Stream object.
-            dataStream.Close()
+            ' Get the request stream. The streams and the response are closed also on an error.
+            Using dataStream As IO.Stream = request_msg.GetRequestStream()
+                ' Write the data to the request stream.
+                dataStream.Write(byteArray, 0, byteArray.Length)
+            End Using
             ' Get the response.
-            Dim response As WebResponse = request_msg.GetResponse()
-            ' Get the stream containing content returned by the server.
-            dataStream = response.GetResponseStream()
-            ' Open the stream using a StreamReader for easy access.
-            Dim reader As New IO.StreamReader(dataStream)
-            ' Read the content.
-            Dim responseFromServer As String = reader.ReadToEnd()
-            ' Clean up the streams.
-            reader.Close()
-            dataStream.Close()
-            response.Close()
-
-            Return responseFromServer
+            Using response As WebResponse = request_msg.GetResponse()
+                ' Open the stream containing content returned by the server using a StreamReader.
+                Using reader As New IO.StreamReader(response.GetResponseStream())
+                    ' Read the content.
+                    Return reader.ReadToEnd()
+                End Using
+            End Using
 
         Catch ex As Exception
             Log_Message("LVM Auth Error(LVM_V2)", ex.Message, Logging.Log_Entry_Type.Error_Login_Operational)
@@ -632,25 +625,23 @@ Public Class Connector
             Dim request_msg As WebRequest = WebRequest.Create(m_Configuration.Service_Unit_URI.Replace("<sessionId>", Session_ID))
             ' Set the Method property of the request to GET.
             request_msg.Method = "Get"
-            ' Get the response.
-            Dim response As WebResponse = request_msg.GetResponse()
-            ' Display the status.
+            ' Get the response. It and its stream are closed also on an error.
+            Dim responseFromServer As String
+            Using response As WebResponse = request_msg.GetResponse()
+                ' Display the status.
 
-            Dim dataStream As IO.Stream = response.GetResponseStream()
-            ' The cast needs an HTTP or HTTPS response. Any other scheme throws here, and the
-            ' function returns "ERROR".
-            Console.WriteLine(CType(response, HttpWebResponse).StatusDescription)
+                ' The cast needs an HTTP or HTTPS response. Any other scheme throws here, and the
+                ' function returns "ERROR".
+                Console.WriteLine(CType(response, HttpWebResponse).StatusDescription)
 
-            ' Open the stream using a StreamReader for easy access.
-            Dim reader As New IO.StreamReader(dataStream)
-            ' Read the content.
-            Dim responseFromServer As String = reader.ReadToEnd()
+                ' Open the stream using a StreamReader for easy access.
+                Using reader As New IO.StreamReader(response.GetResponseStream())
+                    ' Read the content.
+                    responseFromServer = reader.ReadToEnd()
+                End Using
+            End Using
             ' Display the content.
             Console.WriteLine(responseFromServer)
-            ' Clean up the streams.
-            reader.Close()
-            dataStream.Close()
-            response.Close()
 
             ' Only the first 20 characters are logged.
             Log_Message_Robust("Get_LVM_Unit", "Partial Response Follows", Logging.Log_Entry_Type.Debug_Data, "Partial Response:: " & Left(responseFromServer, 20))
@@ -698,23 +689,20 @@ Public Class Connector
             Dim request_msg As WebRequest = WebRequest.Create(URI)
             ' Set the Method property of the request to GET.
             request_msg.Method = "Get"
-            ' Get the response.
-            Dim response As WebResponse = request_msg.GetResponse()
-            ' Display the status.
+            ' Get the response. It and its stream are closed also on an error.
+            Dim responseFromServer As String
+            Using response As WebResponse = request_msg.GetResponse()
+                ' Display the status.
+                Console.WriteLine(CType(response, HttpWebResponse).StatusDescription)
 
-            Dim dataStream As IO.Stream = response.GetResponseStream()
-            Console.WriteLine(CType(response, HttpWebResponse).StatusDescription)
-
-            ' Open the stream using a StreamReader for easy access.
-            Dim reader As New IO.StreamReader(dataStream)
-            ' Read the content.
-            Dim responseFromServer As String = reader.ReadToEnd()
+                ' Open the stream using a StreamReader for easy access.
+                Using reader As New IO.StreamReader(response.GetResponseStream())
+                    ' Read the content.
+                    responseFromServer = reader.ReadToEnd()
+                End Using
+            End Using
             ' Display the content.
             Console.WriteLine(responseFromServer)
-            ' Clean up the streams.
-            reader.Close()
-            dataStream.Close()
-            response.Close()
 
             Log_Message_Robust("Get_LVM_Unit_Interval", "Partial Response Follows", Logging.Log_Entry_Type.Debug_Data, "Partial Response:: " & Left(responseFromServer, 20))
 
