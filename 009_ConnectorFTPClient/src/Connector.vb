@@ -397,11 +397,10 @@ Public Class Connector
                     Dim fileContents As Byte() = System.Text.Encoding.UTF8.GetBytes(reader.ReadToEnd)
                     reader.Close()
                     FTP.ContentLength = fileContents.Length
-                    Dim requestStream As Stream = FTP.GetRequestStream()
-                    requestStream.Write(fileContents, 0, fileContents.Length)
-                    requestStream.Close()
-                    Dim response As Net.FtpWebResponse = FTP.GetResponse()
-                    response.Close()
+                    Using requestStream As Stream = FTP.GetRequestStream()
+                        requestStream.Write(fileContents, 0, fileContents.Length)
+                    End Using
+                    FTP.GetResponse().Close()
 
                     ' move uploaded file to uploaded directory
                     If Not Directory.Exists(dr("Upload Folder").ToString & "\UPLOADED") Then
@@ -427,18 +426,17 @@ Public Class Connector
             FTP = CType(FtpWebRequest.Create(dr("FTP Site")), FtpWebRequest)
             FTP.Method = Net.WebRequestMethods.Ftp.ListDirectory
             FTP.Credentials = New Net.NetworkCredential(dr("FTP Site Username").ToString, dr("FTP Site Password").ToString)
-            Dim response As FtpWebResponse = DirectCast(FTP.GetResponse(), FtpWebResponse)
-            Dim responseStream As Stream = response.GetResponseStream()
-
-            Dim reader As New StreamReader(responseStream)
             Dim myList As New List(Of String)
-            Dim line As String
-            line = reader.ReadLine()
-            ' Reading stops at the first empty line. On any error the function returns Nothing.
-            While Not String.IsNullOrEmpty(line)
-                myList.Add(line)
+            Using response As FtpWebResponse = DirectCast(FTP.GetResponse(), FtpWebResponse)
+                Dim reader As New StreamReader(response.GetResponseStream())
+                Dim line As String
                 line = reader.ReadLine()
-            End While
+                ' Reading stops at the first empty line. On any error the function returns Nothing.
+                While Not String.IsNullOrEmpty(line)
+                    myList.Add(line)
+                    line = reader.ReadLine()
+                End While
+            End Using
             get_FTP_File_List = myList
 
         Catch ex As Exception
