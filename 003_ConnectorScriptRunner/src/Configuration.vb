@@ -8,7 +8,7 @@ Public Class Configuration
     Private m_Configuration_Changes_Saved As Boolean = False
 
 #Region "Private methods"
-    Public Sub dgv_Output_Folder_DoubleClick(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) _
+    Public Sub dgv_Portlet_Details_CellDoubleClick(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) _
                Handles dgv_Portlet_Details.CellDoubleClick
 
         ' RowIndex is -1 for the header row, which is excluded here.
