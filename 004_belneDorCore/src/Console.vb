@@ -432,8 +432,8 @@ Public Class Console
             .Dispose()
         End With
         If dr = Windows.Forms.DialogResult.OK Then
-            ' Schedule edits only change ds_Configuration in memory. The flag makes the next save
-            ' or close notify the scheduler.
+            ' The Schedule dialog has already written its edits to disk. The flag makes the next
+            ' save or close notify the scheduler.
             Save_Scheduler_Changes = True
             ' Refresh the data grid
             Refresh_List()
