@@ -25,6 +25,8 @@ Public Class SchedulerServiceTests
         Queue.Add_Table_Row_From_Trigger(ds.Tables("Trigger"), New Queue.Trigger_Data("PSRunner", "Every 5 Minutes", Queue.Trigger_Types.Periodic_Minutes, "5"))
         Queue.Add_Table_Row_From_Connector(ds.Tables("Connector"), New Queue.Connector_Data("ScriptRunner", "ScriptRunner", "", "", True, True, Now.AddHours(-1), "OK", 0))
         Queue.Add_Table_Row_From_Trigger(ds.Tables("Trigger"), New Queue.Trigger_Data("ScriptRunner", "Every 5 Minutes", Queue.Trigger_Types.Periodic_Minutes, "5"))
+        ' A blank last run date on the active connector counts as a month ago, so it is due.
+        ds.Tables("Connector").Rows(2)("Last_Run_Date") = ""
         Assert.Equal("", Queue.Save_From_Data_Set(ds))
 
         Dim Service As New belneDor_Scheduler_Service.Scheduler_Service

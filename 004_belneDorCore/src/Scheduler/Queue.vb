@@ -481,6 +481,7 @@ Public Class Queue
                 Table_Ensure(dt_Connector)
             Else
                 dt_Connector = Table_Create(Data_Set_Table_Name_Connector)
+                ds_Configuration.Tables.Add(dt_Connector)
             End If
 
             If ds_Configuration.Tables.Contains(Data_Set_Table_Name_Trigger) Then
@@ -488,6 +489,7 @@ Public Class Queue
                 Table_Ensure(dt_Trigger)
             Else
                 dt_Trigger = Table_Create(Data_Set_Table_Name_Trigger)
+                ds_Configuration.Tables.Add(dt_Trigger)
             End If
 
             For Each This_Connector As Connector_Data In Queue_Configuration.Connectors
@@ -590,16 +592,16 @@ Public Class Queue
             dt_Trigger = ds.Tables(Data_Set_Table_Name_Trigger)
 
             For Each dr As DataRow In dt_Connector.Rows
+                ' A missing or unparseable last run date is set to one month ago. This only
+                ' changes the in-memory set and is not saved.
+                If Not IsDate(dr("Last_Run_Date")) Then dr("Last_Run_Date") = ""
+
+                If dr("Last_Run_Date").ToString.Length = 0 Then
+                    dr("Last_Run_Date") = Now.AddMonths(-1)
+                End If
+
                 If CBool(dr("Active")) = False Then
                     Connector_Key = dr("Connector_Key").ToString
-
-                    ' A missing or unparseable last run date is set to one month ago. This only
-                    ' changes the in-memory set and is not saved.
-                    If Not IsDate(dr("Last_Run_Date")) Then dr("Last_Run_Date") = ""
-
-                    If dr("Last_Run_Date").ToString.Length = 0 Then
-                        dr("Last_Run_Date") = Now.AddMonths(-1)
-                    End If
 
                     For Each tdr As DataRow In dt_Trigger.Rows
                         If tdr.RowState <> DataRowState.Deleted AndAlso tdr("Connector_Key").ToString = Connector_Key Then
