@@ -528,8 +528,8 @@ Partial Public Class Connector
         Dim File_Line As String
         'Loop through data until File_Array counter variable is equal to File_Array total records
         While Array_index <= file_Array.Count - 1
-            'Split here
-            Split_Array = Split(file_Array(Array_index), "+")
+            'Split here, without the line break that may follow the segment terminator
+            Split_Array = Split(file_Array(Array_index).TrimStart(ControlChars.Cr, ControlChars.Lf), "+")
             Split_Index = 0
             'Loop through data until Split_Index counter variable is equal to Split_Array total records
             While Split_Index <= Split_Array.Count - 1

@@ -12,8 +12,9 @@ Public Class CBSAACIRNSTests
         File.WriteAllText(Path.Combine(Folder, "a_two.edi"), "UNB+UNOC:3+SENDER:ZZ+RECIP:ZZ+261215:1200+REF1'" & Interchange &
             "UNH+MSG1+CUSRES:D:96A:UN'BGM+962+DOC1+9'ERP+1:A1'ERC+ERR1'RFF+CN:CCN123'UNT+6+MSG1'UNH+MSG2+CUSRES:D:96A:UN'BGM+962+DOC2+9'ERP+1:B1'UNT+4+MSG2'UNE+2+GRP1'UNZ+1+REF1'")
         File.WriteAllText(Path.Combine(Folder, "b_bad.edi"), "this is not EDIFACT")
-        File.WriteAllText(Path.Combine(Folder, "c_erp.edi"), "UNB+UNOC:3+SENDER:ZZ+RECIP:ZZ+261215:1200+REF2++APPREF'" & Interchange &
-            "UNH+MSG3+CUSRES:D:96A:UN'BGM+962+DOC3+9'ERP+1:C1:7'UNT+4+MSG3'UNE+1+GRP1'UNZ+1+REF2'")
+        ' This one has a line break after each segment terminator.
+        File.WriteAllText(Path.Combine(Folder, "c_erp.edi"), ("UNB+UNOC:3+SENDER:ZZ+RECIP:ZZ+261215:1200+REF2++APPREF'" & Interchange &
+            "UNH+MSG3+CUSRES:D:96A:UN'BGM+962+DOC3+9'ERP+1:C1:7'UNT+4+MSG3'UNE+1+GRP1'UNZ+1+REF2'").Replace("'", "'" & vbCrLf))
         Dim Config As Settings.Configuration_Data = Settings.Read()
         Config.Source_Folder = Folder
         Config.Call_Service = True
