@@ -630,7 +630,7 @@ Public Class Connector
             For Each output_row In selected_datatable.Rows
                 output_xml_data = output_xml_data & "<XML_Out>"
                 For Each col In selected_datatable.Columns
-                    output_xml_data = output_xml_data & "<" & col.columnname & ">" & output_row(col.columnname).ToString & "</" & col.columnname & ">"
+                    output_xml_data = output_xml_data & "<" & col.columnname & ">" & System.Security.SecurityElement.Escape(output_row(col.columnname).ToString) & "</" & col.columnname & ">"
                 Next
 
                 ' The opening tag is the literal "<XML_Out>", while the closing tag comes from
@@ -770,7 +770,7 @@ Public Class Connector
             For Each output_row In selected_datatable.Rows
                 output_xml_data = output_xml_data & "<XML_Out>"
                 For Each col In selected_datatable.Columns
-                    output_xml_data = output_xml_data & "<" & col.columnname & ">" & output_row(col.columnname).ToString & "</" & col.columnname & ">"
+                    output_xml_data = output_xml_data & "<" & col.columnname & ">" & System.Security.SecurityElement.Escape(output_row(col.columnname).ToString) & "</" & col.columnname & ">"
                 Next
 
                 output_xml_data = output_xml_data & "</" & selected_datatable.TableName & ">"
@@ -920,7 +920,7 @@ Public Class Connector
             For Each output_row In selected_datatable.Rows
                 output_xml_data = output_xml_data & "<XML_Out>"
                 For Each col In selected_datatable.Columns
-                    output_xml_data = output_xml_data & "<" & col.columnname & ">" & output_row(col.columnname).ToString & "</" & col.columnname & ">"
+                    output_xml_data = output_xml_data & "<" & col.columnname & ">" & System.Security.SecurityElement.Escape(output_row(col.columnname).ToString) & "</" & col.columnname & ">"
                 Next
 
                 output_xml_data = output_xml_data & "</" & selected_datatable.TableName & ">"
@@ -1047,7 +1047,7 @@ Public Class Connector
             For Each output_row In selected_datatable.Rows
                 output_xml_data = output_xml_data & "<XML_Out>"
                 For Each col In selected_datatable.Columns
-                    output_xml_data = output_xml_data & "<" & col.columnname & ">" & output_row(col.columnname).ToString & "</" & col.columnname & ">"
+                    output_xml_data = output_xml_data & "<" & col.columnname & ">" & System.Security.SecurityElement.Escape(output_row(col.columnname).ToString) & "</" & col.columnname & ">"
                 Next
 
                 output_xml_data = output_xml_data & "</" & selected_datatable.TableName & ">"
@@ -1197,7 +1197,7 @@ Public Class Connector
             For Each output_row In selected_datatable.Rows
                 output_xml_data = output_xml_data & "<XML_Out>"
                 For Each col In selected_datatable.Columns
-                    output_xml_data = output_xml_data & "<" & col.columnname & ">" & output_row(col.columnname).ToString & "</" & col.columnname & ">"
+                    output_xml_data = output_xml_data & "<" & col.columnname & ">" & System.Security.SecurityElement.Escape(output_row(col.columnname).ToString) & "</" & col.columnname & ">"
                 Next
 
                 output_xml_data = output_xml_data & "</" & selected_datatable.TableName & ">"

@@ -15,7 +15,7 @@ Public Class BraviTraTests
 
     Private Shared Function Tran_2_06(ByVal Id As Integer) As String
         Return "<tran ID=""" & Id & """><T.2.06.0><EventTS>2026-12-15T11:00:00</EventTS><driverID>D" & Id & "</driverID>" &
-            "<equipment ID=""TRK" & Id & """><equipType>tractor</equipType></equipment><position><lat>45.4</lat><lon>-75.7</lon><posTS>2026-12-15T11:00:00</posTS></position><proximity><city>Ottawa</city><distance>2</distance></proximity></T.2.06.0></tran>"
+            "<equipment ID=""TRK" & Id & """><equipType>tractor</equipType></equipment><position><lat>45.4</lat><lon>-75.7</lon><posTS>2026-12-15T11:00:00</posTS></position><proximity><city>Ottawa &amp; Hull</city><distance>2</distance></proximity></T.2.06.0></tran>"
     End Function
 
     Private Shared Function Run(ByVal Folder As String, ByVal Password As String, Optional ByVal Last_Transaction_ID As String = Nothing) As Process.Execution.Execution_Command
@@ -53,7 +53,7 @@ Public Class BraviTraTests
 
         Assert.Equal("", Command.Error_Message)
         Assert.Contains("<driverID>D1</driverID>", Written(Folder, "T.2.12.0").Single)
-        Assert.Contains("<city>Ottawa</city>", Written(Folder, "T.2.06.0").Single)
+        Assert.Contains("<city>Ottawa &amp; Hull</city>", Written(Folder, "T.2.06.0").Single)
         Assert.Equal("2", Settings.Read().Last_Transaction_ID)
 
         File.WriteAllText(Queue_File, "<tranBlock>" & Tran_2_12(1) & Tran_2_06(2) & Tran_2_12(3) & "</tranBlock>")
