@@ -166,8 +166,8 @@ Public Class Connector
                         If IsNothing(sData) = False Then
 
                             ' This holds the length of the status text, not a message count: 7 for
-                            ' "SUCCESS" and 4 for "FAIL". It is therefore always above zero here.
-                            m_Execution_Command.Records_Returned = sData.Length
+                            ' "SUCCESS". "FAIL" counts no records.
+                            m_Execution_Command.Records_Returned = If(sData = "FAIL", 0, sData.Length)
 
                             If m_Execution_Command.Records_Returned > 0 Then
                                 Select Case m_Execution_Command.Return_Data_As

@@ -198,9 +198,9 @@ Public Class Connector
 
                         If Not IsNothing(SOAP_Result) Then
 
-                            ' Data_From_Service only returns "SUCCESS" or "FAIL", so this count is
-                            ' the status text length (7 or 4) rather than a record count.
-                            m_Execution_Command.Records_Returned = SOAP_Result.Length
+                            ' Data_From_Service only returns "SUCCESS" or "FAIL". A failed transfer
+                            ' counts no records; success counts the status text length (7).
+                            m_Execution_Command.Records_Returned = If(SOAP_Result = "FAIL", 0, SOAP_Result.Length)
 
                             If m_Execution_Command.Records_Returned > 0 Then
                                 Select Case m_Execution_Command.Return_Data_As
@@ -283,6 +283,7 @@ Public Class Connector
     Private Shared Function FTP_Download(dr As DataRow) As Boolean
         Dim myFileList As List(Of String) = get_FTP_File_List(dr)
         Dim myFileList1 As New List(Of String)
+        Dim Downloaded As New List(Of String)
 
         If Not IsNothing(myFileList) Then
             ' Only the text after the last "." is compared, without case. "*.xml" keeps "a.b.XML",
@@ -321,16 +322,16 @@ Public Class Connector
                         ' The result reflects only the last file attempted. An empty or fully
                         ' filtered list leaves it False.
                         FTP_Download = True
+                        Downloaded.Add(remoteF)
                     Catch ex As Exception
                         Log_Message_Error_Operational("FTP_CLIENT_FTP_Download", ex)
                         FTP_Download = False
                     End Try
                 End If
             Next
-            ' Deletion covers every entry that passed the filter, whether or not its own download
-            ' succeeded.
+            ' Deletion covers only the entries whose own download succeeded.
             If Not IsNothing(dr("Delete After Download")) AndAlso CBool(dr("Delete After Download")) Then
-                Delete_FTP_Downloads(myFileList, dr)
+                Delete_FTP_Downloads(Downloaded, dr)
             End If
         Else
             ' A Nothing list means the directory listing failed and has already been logged.

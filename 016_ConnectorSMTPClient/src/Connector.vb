@@ -192,14 +192,14 @@ Public Class Connector
                         End If
 
                         ' Data_From_SMTP_Service returns only "SUCCESS" or "FAIL", so
-                        ' Records_Returned is the length of that word, 7 or 4, and the > 0 test
-                        ' always passes. Data_From_Service is set only when Call_Service is True
+                        ' Records_Returned is the length of "SUCCESS", 7, or 0 for "FAIL", which
+                        ' skips the data return. Data_From_Service is set only when Call_Service is True
                         ' and is reset to Nothing after each use. With Call_Service False this
                         ' throws, and the Catch ends the loop for every remaining endpoint.
                         If Not IsNothing(Data_From_Service) Then
 
                             'Store the count of records returned.
-                            m_Execution_Command.Records_Returned = Data_From_Service.Length
+                            m_Execution_Command.Records_Returned = If(Data_From_Service = "FAIL", 0, Data_From_Service.Length)
 
                             'Only return data if the top level Execute function asks for it. Making it empty is the same as returning nothing.
                             If m_Execution_Command.Records_Returned > 0 Then

@@ -79,6 +79,7 @@ Public Class EmailReaderTests
 
         Dim Command As Process.Execution.Execution_Command = Run_Mailbox(Folder, "IMAP", "1143", "wrong", "")
         Assert.Contains("Process_DataRow", Command.Error_Message)
+        Assert.Equal(0, Command.Records_Returned)
         Assert.Contains(Connector.View_Log().Rows.Cast(Of DataRow), Function(r) CBool(r("Is_Error")) AndAlso r("Source_Sub").ToString.StartsWith("Process_DataRow"))
     End Sub
 

@@ -52,4 +52,20 @@ Public Class FTPClientTests
         Assert.Contains(Connector.View_Log().Rows.Cast(Of DataRow), Function(r) CBool(r("Is_Error")) AndAlso r("Source_Sub").ToString = "FTP_CLIENT_FTP_Upload")
     End Sub
 
+    <Fact>
+    Public Sub A_Failed_Download_Counts_No_Records_And_Keeps_The_Remote_File()
+        Dim Folder As String = ScriptRunnerTests.Test_Folder("FTPClient")
+        For Each f As String In Directory.GetFiles(Server_Root) : File.Delete(f) : Next
+        Directory.CreateDirectory(Path.Combine(Folder, "up"))
+        File.WriteAllText(Path.Combine(Server_Root, "a.xml"), "<a/>")
+        ' A folder of the same name in the way makes the local write fail.
+        Directory.CreateDirectory(Path.Combine(Folder, "down", "a.xml"))
+
+        Dim Command As Process.Execution.Execution_Command = Run_Site(Folder, "belnedor")
+
+        Assert.Contains("FTP_CLIENT_FTP_Download", Command.Error_Message)
+        Assert.Equal(0, Command.Records_Returned)
+        Assert.True(File.Exists(Path.Combine(Server_Root, "a.xml")))
+    End Sub
+
 End Class
