@@ -23,11 +23,12 @@ Public Class Configuration
     End Sub
     Public Sub dgv_Portlet_Details_CellFormatting(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellFormattingEventArgs) _
                 Handles dgv_Portlet_Details.CellFormatting
-        If e.ColumnIndex = dgv_Portlet_Details.Columns("Script File").Index Then
+        ' RowIndex is -1 for the column header cells, which have no row to index.
+        If e.ColumnIndex = dgv_Portlet_Details.Columns("Script File").Index AndAlso e.RowIndex >= 0 Then
             dgv_Portlet_Details.Rows(e.RowIndex).Cells(e.ColumnIndex).ToolTipText = _
                 "To set this field, double click on the cell."
         End If
-        If e.ColumnIndex = dgv_Portlet_Details.Columns("Executable").Index Then
+        If e.ColumnIndex = dgv_Portlet_Details.Columns("Executable").Index AndAlso e.RowIndex >= 0 Then
             dgv_Portlet_Details.Rows(e.RowIndex).Cells(e.ColumnIndex).ToolTipText = _
                 "To set this field, double click on the cell."
         End If

@@ -20,7 +20,8 @@ Public Class Configuration
     End Sub
 
     Public Sub dgv_Portlet_Details_CellFormatting(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellFormattingEventArgs) Handles dgv_Portlet_Details.CellFormatting
-        If e.ColumnIndex = dgv_Portlet_Details.Columns.Item("Portlet_Name(.xml)").Index Then
+        ' RowIndex is -1 for the column header cells, which have no row to index.
+        If e.ColumnIndex = dgv_Portlet_Details.Columns.Item("Portlet_Name(.xml)").Index AndAlso e.RowIndex >= 0 Then
             If Not e.Value Is Nothing AndAlso e.Value.ToString <> "" Then
                 With dgv_Portlet_Details.Rows.Item(e.RowIndex).Cells(e.ColumnIndex)
                     ' Column 0 of Portlets_Table holds the portlet name and column 1 the tooltip
