@@ -308,13 +308,15 @@ Public Class Connector
                         FTP.Credentials = New Net.NetworkCredential(dr("FTP Site username").ToString, dr("FTP Site password").ToString)
 
                         Using Response As FtpWebResponse = DirectCast(FTP.GetResponse(), FtpWebResponse)
-                            ' Each file is decoded by StreamReader and written with
-                            ' File.WriteAllText, so its content is handled as text, not raw bytes.
-                            Using reader As StreamReader = New StreamReader(Response.GetResponseStream())
+                            ' Each file is copied byte for byte, so binary and non-UTF-8 files
+                            ' arrive unchanged.
+                            Using reader As Stream = Response.GetResponseStream()
                                 If Not Directory.Exists(dr("Output Folder").ToString) Then
                                     Directory.CreateDirectory(dr("Output Folder").ToString)
                                 End If
-                                File.WriteAllText(Local_Download_Path(dr("Output Folder").ToString, Split(remoteF, "/", , CompareMethod.Text).Last.ToString), reader.ReadToEnd.ToString)
+                                Using Local_File As FileStream = File.Create(Local_Download_Path(dr("Output Folder").ToString, Split(remoteF, "/", , CompareMethod.Text).Last.ToString))
+                                    reader.CopyTo(Local_File)
+                                End Using
                                 reader.Close()
                             End Using
                             Response.Close()
@@ -392,11 +394,8 @@ Public Class Connector
                     FTP = CType(FtpWebRequest.Create(dr("FTP Site") & "/" & fileName), FtpWebRequest)
                     FTP.Method = Net.WebRequestMethods.Ftp.UploadFile
                     FTP.Credentials = New Net.NetworkCredential(dr("FTP Site Username").ToString, dr("FTP Site Password").ToString)
-                    Dim reader As New StreamReader(f.ToString)
-                    ' The file is read as text and sent as UTF-8, so ContentLength is the encoded
-                    ' byte count.
-                    Dim fileContents As Byte() = System.Text.Encoding.UTF8.GetBytes(reader.ReadToEnd)
-                    reader.Close()
+                    ' The file's bytes are sent unchanged.
+                    Dim fileContents As Byte() = File.ReadAllBytes(f)
                     FTP.ContentLength = fileContents.Length
                     Using requestStream As Stream = FTP.GetRequestStream()
                         requestStream.Write(fileContents, 0, fileContents.Length)

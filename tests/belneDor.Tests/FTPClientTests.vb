@@ -25,16 +25,21 @@ Public Class FTPClientTests
         Directory.CreateDirectory(Path.Combine(Folder, "up"))
         File.WriteAllText(Path.Combine(Folder, "up", "one.csv"), "1")
         File.WriteAllText(Path.Combine(Folder, "up", "two.csv"), "2")
-        File.WriteAllText(Path.Combine(Server_Root, "a.xml"), "<a/>")
+        ' Files that are not UTF-8 text travel byte for byte both ways.
+        Dim Latin_1 As Byte() = {&H63, &H61, &H66, &HE9, &HD, &HA}
+        File.WriteAllBytes(Path.Combine(Folder, "up", "three.csv"), Latin_1)
+        File.WriteAllBytes(Path.Combine(Server_Root, "a.xml"), Latin_1)
         File.WriteAllText(Path.Combine(Server_Root, "b.txt"), "b")
 
         Dim Command As Process.Execution.Execution_Command = Run_Site(Folder, "belnedor")
 
         Assert.Equal("", Command.Error_Message)
         Assert.Equal("1", File.ReadAllText(Path.Combine(Server_Root, "one.csv")))
+        Assert.Equal(Latin_1, File.ReadAllBytes(Path.Combine(Server_Root, "three.csv")))
         Assert.True(File.Exists(Path.Combine(Server_Root, "two.csv")))
-        Assert.Equal(2, Directory.GetFiles(Path.Combine(Folder, "up", "UPLOADED")).Length)
+        Assert.Equal(3, Directory.GetFiles(Path.Combine(Folder, "up", "UPLOADED")).Length)
         Assert.Equal({"a.xml"}, Directory.GetFiles(Path.Combine(Folder, "down")).Select(Function(f) Path.GetFileName(f)))
+        Assert.Equal(Latin_1, File.ReadAllBytes(Path.Combine(Folder, "down", "a.xml")))
         Assert.False(File.Exists(Path.Combine(Server_Root, "a.xml")))
         Assert.True(File.Exists(Path.Combine(Server_Root, "b.txt")))
     End Sub
